@@ -1,0 +1,15 @@
+Namespace BS.CG.WindowUI
+Partial Class BSLabels
+    Inherits System.Windows.Forms.Button
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+    End Sub
+End Class
+End Namespace

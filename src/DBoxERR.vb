@@ -1,0 +1,49 @@
+Imports DalnoNix.BS.CG
+
+''' <summary>
+''' Its only button returns DialogResult.OK.
+''' </summary>
+Public Class DBoxERR
+    Inherits DALNONIXWin.SkinMain
+    Private bsname As String = ""
+    Private bstxt As String = ""
+    ''' <summary>
+    ''' Omitted arguments fall back to the default title and message.
+    ''' </summary>
+    Public Sub New(Optional ByVal name As String = "错误通知", Optional ByVal txt As String = "错误内容!")
+        MyBase.New()
+        InitializeComponent()
+        bsname = name
+        bstxt = txt
+    End Sub
+    Private Sub BsButton1_Click(sender As Object, e As EventArgs) Handles BsButton1.Click
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+    Private Sub 错误通知信息_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+        Dim sf As New SolidBrush(Color.FromArgb(100, 100, 100))
+        Dim sftxt As New SolidBrush(Color.FromArgb(100, 100, 100))
+        Dim b_test As New Point(20, 20)
+        Dim br1 As New Pen(Color.FromArgb(232, 232, 232), 1)
+        With e.Graphics
+            .CompositingMode = Drawing2D.CompositingMode.SourceOver
+            .CompositingQuality = Drawing2D.CompositingQuality.HighQuality
+            .InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+            .PixelOffsetMode = Drawing2D.PixelOffsetMode.HighSpeed
+            .SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+            .TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
+            .DrawImage(My.Resources.DialogBoxErr, New Rectangle(b_test.X, b_test.Y, 25, 25))
+            ' Title starts at (20+30, 20+7) = (50, 27), right of the 25-pixel icon at (20, 20).
+            b_test.Offset(30, 7)
+            .DrawString(bsname, New Font(My.Resources.要使用的字体, 10, FontStyle.Bold), sf, b_test)
+            ' Message sits at (50, 77), above the button at y 117.
+            b_test.Offset(0, 50)
+            ' Drawn from a point, the text breaks only at its own newlines.
+            .DrawString(bstxt, New Font(My.Resources.要使用的字体, 10), sftxt, b_test)
+        End With
+    End Sub
+
+    Private Sub 错误通知信息_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+    End Sub
+End Class

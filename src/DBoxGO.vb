@@ -1,0 +1,53 @@
+Imports DalnoNix.BS.CG
+
+''' <summary>
+''' The caller reads DialogResult: OK from the OK button, No from the continue button.
+''' </summary>
+Public Class DBoxGO
+    Inherits DALNONIXWin.SkinMain
+    Private bsname As String = ""
+    Private bstxt As String = ""
+    ''' <summary>
+    ''' Both strings are set once here; the paint handler reads them on every repaint.
+    ''' </summary>
+    Public Sub New(Optional ByVal name As String = "确认提示", Optional ByVal txt As String = "用户须知的信息!")
+        MyBase.New()
+        InitializeComponent()
+        bsname = name
+        bstxt = txt
+    End Sub
+    Private Sub BsButton1_Click(sender As Object, e As EventArgs) Handles BsButton1.Click
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+    Private Sub 确认继续通知_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+        Dim sf As New SolidBrush(Color.FromArgb(100, 100, 100))
+        Dim sftxt As New SolidBrush(Color.FromArgb(240, 65, 52))
+        Dim b_test As New Point(20, 20)
+        Dim br1 As New Pen(Color.FromArgb(232, 232, 232), 1)
+        With e.Graphics
+            .CompositingMode = Drawing2D.CompositingMode.SourceOver
+            .CompositingQuality = Drawing2D.CompositingQuality.HighQuality
+            .InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+            .PixelOffsetMode = Drawing2D.PixelOffsetMode.HighSpeed
+            .SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+            .TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
+            .DrawImage(My.Resources.DialogBoxJiXu, New Rectangle(b_test.X, b_test.Y, 25, 25))
+            ' Title starts at (20+30, 20+7) = (50, 27), beside the 25-pixel icon.
+            b_test.Offset(30, 7)
+            .DrawString(bsname, New Font(My.Resources.要使用的字体, 10, FontStyle.Bold), sf, b_test)
+            ' Message sits at (50, 77), above the buttons at y 131.
+            b_test.Offset(0, 50)
+            ' Drawn from a point, the text breaks only at its own newlines.
+            .DrawString(bstxt, New Font(My.Resources.要使用的字体, 10), sftxt, b_test)
+        End With
+    End Sub
+    Private Sub BsButton2_Click(sender As Object, e As EventArgs) Handles BsButton2.Click
+        Me.DialogResult = Windows.Forms.DialogResult.No
+        Me.Close()
+    End Sub
+
+    Private Sub 确认继续通知_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+    End Sub
+End Class
