@@ -38,5 +38,12 @@ Namespace BS.CG.WindowUI
             Me.BottomLeft = bottomLeft
             Me.BottomRigth = bottomRight
         End Sub
+
+        ''' <summary>
+        ''' The same radius for all four corners.
+        ''' </summary>
+        Public Sub New(radius As Integer)
+            Me.New(radius, radius, radius, radius)
+        End Sub
     End Structure
 End Namespace

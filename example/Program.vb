@@ -1,0 +1,14 @@
+''' <summary>
+''' The one short start of the library: a form hosting its controls.
+''' </summary>
+Module Program
+    Sub Main()
+        Application.EnableVisualStyles()
+        Dim form As New Form With {.Text = "DalnoNix", .Width = 640, .Height = 480}
+        Dim answer As New Label With {.Location = New Point(130, 18), .AutoSize = True}
+        Dim ask As New BS.CG.WindowUI.BSButton With {.Text = "DBoxGO", .Location = New Point(12, 12), .Size = New Size(100, 30)}
+        AddHandler ask.Click, Sub() answer.Text = New DBoxGO().ShowDialog(form).ToString()
+        form.Controls.AddRange({ask, answer})
+        Application.Run(form)
+    End Sub
+End Module
