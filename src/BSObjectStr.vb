@@ -1,0 +1,53 @@
+''' <summary>
+''' Constants of BSTools: the characters and SQL keywords that ReplaceSQLChar removes, and the
+''' date formats of BSgetToDayTime.
+''' </summary>
+Public NotInheritable Class BSObjectStr
+    ' Single characters, removed with an ordinal Replace.
+    Public Const sSql0 As String = "'"
+    Public Const sSql1 As String = """"
+    Public Const sSql2 As String = ";"
+    Public Const sSql3 As String = ","
+    Public Const sSql4 As String = "("
+    Public Const sSql5 As String = ")"
+    Public Const sSql6 As String = "<"
+    Public Const sSql7 As String = ">"
+    Public Const sSql8 As String = "="
+    Public Const sSql9 As String = "%"
+    Public Const sSql10 As String = "*"
+    Public Const sSql11 As String = "|"
+    Public Const sSql12 As String = "&"
+    Public Const sSql13 As String = "#"
+    Public Const sSql14 As String = "\"
+    Public Const sSql15 As String = "/"
+    ' SQL keywords, removed as case-insensitive regex patterns in this order.
+    Public Const sSql16 As String = "select"
+    Public Const sSql17 As String = "insert"
+    Public Const sSql18 As String = "delete"
+    Public Const sSql19 As String = "update"
+    Public Const sSql20 As String = "execute"
+    Public Const sSql21 As String = "exec"
+    Public Const sSql22 As String = "declare"
+    Public Const sSql23 As String = "union"
+    Public Const sSql24 As String = "truncate"
+    Public Const sSql25 As String = "drop"
+    Public Const sSql26 As String = "create"
+    Public Const sSql27 As String = "alter"
+    Public Const sSql28 As String = "xp_cmdshell"
+    Public Const sSql29 As String = "master"
+    Public Const sSql30 As String = "sysobjects"
+    Public Const sSql31 As String = "syscolumns"
+    Public Const sSql32 As String = "count"
+    Public Const sSql33 As String = "chr"
+    Public Const sSql34 As String = "char"
+    Public Const sSql35 As String = "mid"
+    Public Const sSql36 As String = "net user"
+    Public Const sSql37 As String = "ascii"
+    Public Const sSql38 As String = "from"
+    ''' <summary>The separator between year, month and day; "--" comments go with it.</summary>
+    Public Const sxh As String = "-"
+    Public Const sd As String = "yyyy-MM-dd"
+    Public Const sdd As String = "yyyy-MM-dd HH:mm:ss"
+    Public Const sbz As String = " 00:00:00"
+    Public Const sbz1 As String = " 23:59:59"
+End Class
