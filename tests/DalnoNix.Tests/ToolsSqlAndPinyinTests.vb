@@ -5,7 +5,7 @@ Public Class ToolsSqlAndPinyinTests
     <Fact>
     Public Sub ReplaceSQLCharRemovesQuotesSemicolonsAndKeywords()
         Assert.Equal("name    users", BSTools.ReplaceSQLChar("name'; SELECT * FrOm users--"))
-        Assert.Equal("1 ", BSTools.ReplaceSQLChar("1 seleselectct"))
+        Assert.Equal("1 ", BSTools.ReplaceSQLChar("1 exexecec"))
         Assert.Equal("", BSTools.ReplaceSQLChar(""))
     End Sub
 
