@@ -8,7 +8,9 @@ Module Program
         Dim answer As New Label With {.Location = New Point(130, 18), .AutoSize = True}
         Dim ask As New BS.CG.WindowUI.BSButton With {.Text = "DBoxGO", .Location = New Point(12, 12), .Size = New Size(100, 30)}
         AddHandler ask.Click, Sub() answer.Text = New DBoxGO().ShowDialog(form).ToString()
-        form.Controls.AddRange({ask, answer})
+        Dim combo As New BS.Framework.WindowUI.Controls.BSComboBox With {.Location = New Point(12, 56)}
+        combo.AddItme({"Apple", "Pear", "Plum"})
+        form.Controls.AddRange({ask, answer, combo})
         Application.Run(form)
     End Sub
 End Module

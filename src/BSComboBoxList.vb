@@ -60,14 +60,17 @@ Public Class BSComboBoxList
 #End Region
 
 #Region "事件"
+    Private picked As Boolean
     Private Sub BSComboBoxList_MouseClick(sender As BSButtonIcoAndTxt, e As MouseEventArgs)
+        picked = True
         RaiseEvent MouseClickList(sender.BSText)
         ' Disposes only after the MouseClickList handlers have run.
         MyBase.Dispose()
     End Sub
 
-    Private Sub BSComboBoxList_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
-        If Me.Text = "BSTextBoxSearch" Then
+    Private Sub BSComboBoxList_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        ' The popup disposes the list when it closes; without a pick, the combo may open again.
+        If Not picked Then
             RaiseEvent MouseLostFocus()
         End If
     End Sub

@@ -15,16 +15,22 @@ Namespace SuperContextMenu
             _host.Margin = Padding.Empty
             _host.Padding = Padding.Empty
             _host.AutoSize = False
+            _host.ControlAlign = ContentAlignment.TopLeft
             Me.Padding = Padding.Empty
             Me.AutoSize = False
             Me.Items.Add(_host)
             AddHandler content.Disposed, Sub() If Not Me.IsDisposed Then Me.Close()
+            AddHandler content.SizeChanged, Sub() FitContent()
         End Sub
 
         Protected Overrides Sub OnOpening(e As System.ComponentModel.CancelEventArgs)
+            FitContent()
+            MyBase.OnOpening(e)
+        End Sub
+
+        Private Sub FitContent()
             _host.Size = _content.Size
             Me.Size = _content.Size
-            MyBase.OnOpening(e)
         End Sub
 
         Protected Overrides Sub OnClosed(e As ToolStripDropDownClosedEventArgs)

@@ -18,6 +18,10 @@ Namespace BS.CG.WindowUI
             Me.Factors = If(factors Is Nothing, New Single(-1) {}, factors)
             Me.Positions = If(positions Is Nothing, New Single(-1) {}, positions)
         End Sub
+
+        Public Sub New(color1 As Color, color2 As Color)
+            Me.New(color1, color2, Nothing, Nothing)
+        End Sub
     End Structure
 #End Region
     ''' <summary>

@@ -426,8 +426,8 @@ Namespace BS.Framework.WindowUI.Controls
             If Me._ControlState = EnumControlState.HeightLight Then
                 ' The highlight border is drawn over the normal border, and the outer colour is
                 ' drawn around the path.
-                GDIHelper.DrawPathBorder(g, path, Me.HeightLightControlColor.InnerColor)
-                GDIHelper.DrawPathOuterBorder(g, path, Me.HeightLightControlColor.OuterColor)
+                GDIHelper.DrawPathBorder(g, path, Me.HeightLightControlColor.First)
+                GDIHelper.DrawPathOuterBorder(g, path, Me.HeightLightControlColor.Second)
             End If
 
         End Sub
