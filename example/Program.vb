@@ -10,7 +10,9 @@ Module Program
         AddHandler ask.Click, Sub() answer.Text = New DBoxGO().ShowDialog(form).ToString()
         Dim combo As New BS.Framework.WindowUI.Controls.BSComboBox With {.Location = New Point(12, 56)}
         combo.AddItme({"Apple", "Pear", "Plum"})
-        form.Controls.AddRange({ask, answer, combo})
+        Dim code As New RichTextBox With {.Location = New Point(330, 12), .Size = New Size(280, 60), .Text = "Dim n = 42 ' answer"}
+        AddHandler form.Shown, Sub() Call New BSCodeSyntax.BSCSyntax().HighLightRichEdit(code)
+        form.Controls.AddRange({ask, answer, combo, code})
         Application.Run(form)
     End Sub
 End Module

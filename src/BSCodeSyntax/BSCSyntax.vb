@@ -31,7 +31,7 @@ Public Class BSCSyntax
 
     Private m_iKwdCount As Integer
     ''' <summary>
-    ''' Each set is "#" followed by its words, each ending with Chr(3).
+    ''' Each set is "#" followed by its words, each ending with "#".
     ''' </summary>
     Private m_sKwdSet() As String
     Private m_sKwdTitle() As String
@@ -124,9 +124,9 @@ Public Class BSCSyntax
             ReadFont(s, ipos, m_objNumFont)
         Next
 
-        ReadKeys("ÂÖ≥ÈîÆÂ≠ó0", "KeyWord0", "KeyWords0")
-        ReadKeys("Á©∫‰ª£Á†ÅÊÆµ0", SysInfo.NumberDetail, "CodeBlock1")
-        ReadKeys("Á©∫‰ª£Á†ÅÊÆµ1", "KeyWord0", "CodeBlock0")
+        ReadKeys("关键字0", SysInfo.KeyWord0, SysInfo.KeyWords0)
+        ReadKeys("空代码段0", SysInfo.NumberDetail, SysInfo.CodeBlock1)
+        ReadKeys("空代码段1", SysInfo.KeyWord0, SysInfo.CodeBlock0)
 
         ss = Split(SysInfo.OtherDetail, vbCrLf)
         For i = 0 To UBound(ss)
@@ -138,40 +138,40 @@ Public Class BSCSyntax
             sval = Trim(Right(s, Len(s) - ipos))
 
             Select Case UCase(sname)
-                Case "ÂºïÁî®Á¨¶"
+                Case "引用符"
                     sval = sval
 
-                Case "ÂºïÁî®Á¨¶ÂêØÂßã"
+                Case "引用符启始"
                     m_sQuotFlag1 = sval
 
-                Case "ÂºïÁî®Á¨¶ÁªìÊùü"
+                Case "引用符结束"
                     m_sQuotFlag2 = sval
 
-                Case "Â§öË°åÂºïÁî®"
-                    m_bMultiLine = IIf(LCase(sval) = "ÊòØ", True, False)
+                Case "多行引用"
+                    m_bMultiLine = IIf(LCase(sval) = "是", True, False)
 
-                Case "Ë°åÊ≥®ÈáäÊ†áËÆ∞0"
+                Case "行注释标记0"
                     m_sLnCommFlag1 = sval
 
-                Case "Ë°åÊ≥®ÈáäÊ†áËÆ∞1"
+                Case "行注释标记1"
                     m_sLnCommFlag2 = sval
 
-                Case "ÂùóÊ≥®ÈáäÂºÄÂßã0"
+                Case "块注释开始0"
                     m_sBlkCommHead1 = sval
 
-                Case "ÂùóÊ≥®ÈáäÁªìÊùü0"
+                Case "块注释结束0"
                     m_sBlkCommFoot1 = sval
 
-                Case "ÂùóÊ≥®ÈáäÂºÄÂßã1"
+                Case "块注释开始1"
                     m_sBlkCommHead2 = sval
 
-                Case "ÂùóÊ≥®ÈáäÁªìÊùü1"
+                Case "块注释结束1"
                     m_sBlkCommFoot2 = sval
 
-                Case "Â§ßÂ∞èÂÜôÂå∫ÂàÜ"
-                    m_bCase = IIf(LCase(sval) = "ÊòØ", True, False)
+                Case "大小写区分"
+                    m_bCase = IIf(LCase(sval) = "是", True, False)
 
-                Case "ËΩ¨‰πâÂ≠óÁ¨¶"
+                Case "转义字符"
                     m_sEscape = sval
 
 
@@ -223,7 +223,7 @@ Public Class BSCSyntax
             s = w(i)
             ' Each word is trimmed and, when case is ignored, uppercased to match the UCase
             ' applied in TreatKeyWord.
-            m_sKwdSet(m_iKwdCount) = m_sKwdSet(m_iKwdCount) & IIf(m_bCase, Trim(s), UCase(Trim(s))) & Chr(3)
+            m_sKwdSet(m_iKwdCount) = m_sKwdSet(m_iKwdCount) & IIf(m_bCase, Trim(s), UCase(Trim(s))) & "#"
         Next
 
     End Sub
@@ -241,29 +241,29 @@ Public Class BSCSyntax
         If (sName <> "" And sVal <> "") Then
 
             Select Case LCase(sName)
-                Case "ÂâçÊôØ"
+                Case "前景"
                     Font.bForecolor = True
                     Font.ForeColor = Color.FromArgb(CInt(sVal))
                     ' Each colour is also added to the colour manager so the RTF colour table
                     ' contains it.
                     m_objColorManager.AddColor(Color.FromArgb(CLng(sVal)))
 
-                Case "ËÉåÊôØ"
+                Case "背景"
                     Font.bBackcolor = True
                     Font.BackColor = Color.FromArgb(CInt(sVal))
                     m_objColorManager.AddColor(Color.FromArgb(CLng(sVal)))
 
-                Case "Á≤ó‰ΩìÂ≠ó‰ΩìÊ†∑Âºè"
-                    Font.bold = IIf(LCase(sVal) = "ÊòØ", True, False)
+                Case "粗体字体样式"
+                    Font.bold = IIf(LCase(sVal) = "是", True, False)
 
-                Case "Êñú‰ΩìÂ≠ó‰ΩìÊ†∑Âºè"
-                    Font.italic = IIf(LCase(sVal) = "ÊòØ", True, False)
+                Case "斜体字体样式"
+                    Font.italic = IIf(LCase(sVal) = "是", True, False)
 
-                Case "Â∏¶‰∏ãÂàíÁ∫øÁöÑÂ≠ó‰ΩìÊ†∑Âºè"
-                    Font.underline = IIf(LCase(sVal) = "ÊòØ", True, False)
+                Case "带下划线的字体样式"
+                    Font.underline = IIf(LCase(sVal) = "是", True, False)
 
-                Case "Â∏¶Âà†Èô§Á∫øÁöÑÂ≠ó‰ΩìÊ†∑Âºè"
-                    Font.strike = IIf(LCase(sVal) = "ÊòØ", True, False)
+                Case "带删除线的字体样式"
+                    Font.strike = IIf(LCase(sVal) = "是", True, False)
 
                 Case Else
                     'nothing to do
@@ -303,7 +303,7 @@ Public Class BSCSyntax
 
         ' The colour table comes from m_sColorRtf, so ReadSTX must have run first. The outer group
         ' opened here is closed only by the "}" added when Rtf is assigned.
-        m_oString.Append("{\rtf1\fbidis\ansi\ansicpg936\deff0\deflang2052{\fonttbl{\f1\fswiss\fcharset134 }}" & m_sColorRtf & vbCrLf & "\viewkind1\uc1\pard\f1\fs" & CStr(f_size) & " ")
+        m_oString.Append("{\rtf1\fbidis\ansi\ansicpg936\deff0\deflang2052{\fonttbl{\f1\fswiss\fcharset134 ;}}{\colortbl ;" & m_sColorRtf & "}" & vbCrLf & "\viewkind1\uc1\pard\f1\fs" & CStr(f_size) & " ")
 
         ' Quote and comment states carry across words and lines during one run, and start clean on
         ' every call.
@@ -336,34 +336,26 @@ Public Class BSCSyntax
             End If
 
 
-            ' The backslash must be escaped first. Otherwise the backslashes added for braces and
-            ' spaces would be doubled again.
+            ' The backslash must be escaped first. Otherwise the backslashes added for braces
+            ' would be doubled again.
             Lines(i) = Replace(Lines(i), "\", "\\", 1, -1, CompareMethod.Binary)
             Lines(i) = Replace(Lines(i), "{", "\{", 1, -1, CompareMethod.Binary)
             Lines(i) = Replace(Lines(i), "}", "\}", 1, -1, CompareMethod.Binary)
-            Lines(i) = Replace(Lines(i), " ", "\ ", 1, -1, CompareMethod.Binary)
 
 
             Lines(i) = Replace(Lines(i), vbTab, "\tab ", 1, -1, CompareMethod.Binary)
-            ' Both CR and LF become "\par ", so a CRLF pair yields two of them.
-            Lines(i) = Replace(Lines(i), vbCr, "\par ", 1, -1, CompareMethod.Binary)
-            Lines(i) = Replace(Lines(i), Chr(13), "\par ", 1, -1, CompareMethod.Binary)
-            Lines(i) = Replace(Lines(i), Chr(10), "\par ", 1, -1, CompareMethod.Binary)
-            Lines(i) = Replace(Lines(i), Chr(10), "\par ", 1, -1, CompareMethod.Binary)
+            ' A CRLF pair becomes LF, so the text splits into its lines on LF.
+            Lines(i) = Replace(Lines(i), vbCr, "", 1, -1, CompareMethod.Binary)
 
-            Line = Split(Lines(i), vbCrLf, -1, CompareMethod.Binary)
+            Line = Split(Lines(i), vbLf, -1, CompareMethod.Binary)
 
             For p = 0 To UBound(Line)
                 HighLightLine(Line(p))
 
-                ' These replaces turn the escaped spaces, tabs and paragraph markers back into raw
-                ' characters before the text is appended.
-                Lines(i) = Replace(Line(p), "\ ", " ", 1, -1, CompareMethod.Binary)
-                Lines(i) = Replace(Lines(i), "\tab ", vbTab, 1, -1, CompareMethod.Binary)
-                Lines(i) = Replace(Lines(i), "\par ", vbCr, 1, -1, CompareMethod.Binary)
-                Lines(i) = Replace(Lines(i), "\par ", Chr(13), 1, -1, CompareMethod.Binary)
-                Lines(i) = Replace(Lines(i), "\par ", Chr(10), 1, -1, CompareMethod.Binary)
-                Lines(i) = Replace(Lines(i), "\par ", Chr(10), 1, -1, CompareMethod.Binary)
+                ' The escaped tabs go back to raw characters, and every line but the last ends
+                ' with a paragraph mark (RTF ignores raw line ends).
+                Lines(i) = Replace(Line(p), "\tab ", vbTab, 1, -1, CompareMethod.Binary)
+                If p < UBound(Line) Then Lines(i) = Lines(i) & "\par "
 
                 Lines(i) = Lines(i) & vbCrLf
 
