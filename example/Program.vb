@@ -4,7 +4,7 @@
 Module Program
     Sub Main()
         Application.EnableVisualStyles()
-        Dim form As New Form With {.Text = "DalnoNix", .Width = 640, .Height = 480}
+        Dim form As New Form With {.Text = "DalnoNix", .Width = 900, .Height = 560}
         Dim answer As New Label With {.Location = New Point(130, 18), .AutoSize = True}
         Dim ask As New BS.CG.WindowUI.BSButton With {.Text = "DBoxGO", .Location = New Point(12, 12), .Size = New Size(100, 30)}
         AddHandler ask.Click, Sub() answer.Text = New DBoxGO().ShowDialog(form).ToString()
@@ -12,7 +12,15 @@ Module Program
         combo.AddItme({"Apple", "Pear", "Plum"})
         Dim code As New RichTextBox With {.Location = New Point(330, 12), .Size = New Size(280, 60), .Text = "Dim n = 42 ' answer"}
         AddHandler form.Shown, Sub() Call New BSCodeSyntax.BSCSyntax().HighLightRichEdit(code)
-        form.Controls.AddRange({ask, answer, combo, code})
+        Dim grid As New BS2020DataGridView With {.Location = New Point(12, 110), .Size = New Size(870, 400), .BSShowCheck = True}
+        form.Controls.AddRange({ask, answer, combo, code, grid})
+        Dim table As New DataTable
+        table.Columns.Add("ID")
+        table.Columns.Add("Name")
+        For i = 1 To 25
+            table.Rows.Add(i, "Item " & i)
+        Next
+        grid.AddSetData(table)
         Application.Run(form)
     End Sub
 End Module

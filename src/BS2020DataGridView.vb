@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 Imports DalnoNix.BS.CG.WindowUI
-Imports DalnoNix.BS.API.Config
+Imports DalnoNix.BSini
 
 Public Class BS2020DataGridView
 

@@ -173,6 +173,10 @@ Public Class BS2020DataGridViewB
 
     End Sub
     ''' <summary>
+    ''' INI section under which the page size is kept; the host sets it.
+    ''' </summary>
+    Public Property BSTABLE As String
+    ''' <summary>
     ''' 将Datatable加入控件显示
     ''' </summary>
     Public Sub AddSetData(ByVal sender As DataTable)

@@ -69,6 +69,8 @@ int GetPrivateProfileStringA(const char *section, const char *key, const char *d
     char buf[4096], *value = NULL;
     const char *found = def ? def : "";
     int in = 0, match, n;
+    /* A missing section or key name finds nothing, and the default is given. */
+    if (!section || !key) *data = 0;
     for (line = strtok_r(data, "\r\n", &save); line; line = strtok_r(NULL, "\r\n", &save)) {
         if (is_header(line, section, &match)) in = match;
         else if (in && is_key(line, key, buf, sizeof buf, &value)) { found = value; break; }
@@ -90,7 +92,7 @@ int WritePrivateProfileStringA(const char *section, const char *key, const char 
     char *path = unix_path(file), *data = read_all(path), *line, *next;
     char buf[4096], *old;
     int in = 0, match, done = 0;
-    FILE *f = fopen(path, "wb");
+    FILE *f = section && key && value ? fopen(path, "wb") : NULL;
     if (!f) { free(data); free(path); return 0; }
     for (line = data; *line; line = next) {
         size_t len = strcspn(line, "\n");

@@ -6,7 +6,7 @@
 Friend Module UI
     ''' <summary>Shows a form holding the controls, runs the check, then closes it.</summary>
     Public Sub OnForm(check As Action(Of Form), ParamArray controls As Control())
-        Using f As New Form With {.Width = 700, .Height = 500, .StartPosition = FormStartPosition.Manual}
+        Using f As New Form With {.Text = "Test", .Width = 700, .Height = 500, .StartPosition = FormStartPosition.Manual}
             f.Controls.AddRange(controls)
             f.Show()
             Pump()
@@ -40,6 +40,20 @@ Friend Module UI
         Raise(ctrl, "OnClick", CType(e, EventArgs))
         Raise(ctrl, "OnMouseClick", e)
         Pump(10)
+    End Sub
+
+    ''' <summary>Runs act, answering each DBoxGO and DBoxOK that opens meanwhile with OK.</summary>
+    Public Sub AnsweringOK(act As Action)
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   For Each f In Application.OpenForms.OfType(Of Form).Where(Function(d) (TypeOf d Is DBoxGO OrElse TypeOf d Is DBoxOK) AndAlso d.Visible).ToArray()
+                                       Find(Of Button)(f, "BsButton1").PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            act()
+            t.Stop()
+        End Using
     End Sub
 
     ''' <summary>Lets queued messages and timers run for ms milliseconds.</summary>
