@@ -13,7 +13,14 @@ Module Program
         Dim code As New RichTextBox With {.Location = New Point(330, 12), .Size = New Size(280, 60), .Text = "Dim n = 42 ' answer"}
         AddHandler form.Shown, Sub() Call New BSCodeSyntax.BSCSyntax().HighLightRichEdit(code)
         Dim grid As New BS2020DataGridView With {.Location = New Point(12, 110), .Size = New Size(870, 400), .BSShowCheck = True}
-        form.Controls.AddRange({ask, answer, combo, code, grid})
+        Dim range As New Label With {.Location = New Point(330, 84), .AutoSize = True}
+        Dim pick As New BS.CG.WindowUI.BSButton With {.Text = "BSTimeForm", .Location = New Point(220, 52), .Size = New Size(100, 30)}
+        AddHandler pick.Click, Sub()
+                                   Dim picker As New BSTimeForm(Today, Today)
+                                   AddHandler picker.BSGetDatetime, Sub(a, b) range.Text = a & " - " & b
+                                   Call New SuperContextMenu.PoperContainer(picker).Show(pick.PointToScreen(New Point(0, pick.Height)))
+                               End Sub
+        form.Controls.AddRange({ask, answer, combo, code, grid, pick, range})
         Dim table As New DataTable
         table.Columns.Add("ID")
         table.Columns.Add("Name")

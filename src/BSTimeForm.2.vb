@@ -9,7 +9,7 @@ Partial Public Class BSTimeForm
 
 #Region "窗体属性设置"
 
-    Private Sub BSTimeForm_Load(sender As Object, e As EventArgs)
+    Private Sub BSTimeForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Timer1.Start()
     End Sub
 

@@ -234,7 +234,7 @@ Partial Public Class BSTimeForm
         End Select
     End Function
 
-    Private Sub BsmPanel15_MouseClick(ByVal sender As BSMPanel, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BsmPanel15.MouseClick, BsmPanel21.MouseClick, BsmPanel20.MouseClick, BsmPanel19.MouseClick, BsmPanel18.MouseClick, BsmPanel17.MouseClick, BsmPanel16.MouseClick, BsmPanel28.MouseClick, BsmPanel27.MouseClick, BsmPanel26.MouseClick, BsmPanel25.MouseClick
+    Private Sub BsmPanel15_MouseClick(ByVal sender As BSMPanel, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BsmPanel15.MouseClick, BsmPanel21.MouseClick, BsmPanel20.MouseClick, BsmPanel19.MouseClick, BsmPanel18.MouseClick, BsmPanel17.MouseClick, BsmPanel16.MouseClick, BsmPanel28.MouseClick, BsmPanel27.MouseClick, BsmPanel26.MouseClick, BsmPanel25.MouseClick, BsmPanel22.MouseClick, BsmPanel23.MouseClick, BsmPanel24.MouseClick, BsmPanel29.MouseClick, BsmPanel30.MouseClick, BsmPanel31.MouseClick, BsmPanel32.MouseClick, BsmPanel33.MouseClick, BsmPanel34.MouseClick, BsmPanel35.MouseClick, BsmPanel36.MouseClick, BsmPanel37.MouseClick, BsmPanel38.MouseClick, BsmPanel39.MouseClick, BsmPanel40.MouseClick, BsmPanel41.MouseClick, BsmPanel42.MouseClick, BsmPanel43.MouseClick, BsmPanel44.MouseClick, BsmPanel45.MouseClick
         ' Shifting by the difference keeps the month, year and time of day and only changes the
         ' day. For example, on the 10th, clicking 25 adds 15 days.
         QiShiTime = QiShiTime.AddDays(sender.BSNumber - QiShiTime.Day)
@@ -243,14 +243,14 @@ Partial Public Class BSTimeForm
         RaiseEvent BSGetDatetime(QiShiTime, JieShuTime)
     End Sub
 
-    Private Sub BsmPanel46_MouseClick(ByVal sender As BSMPanel, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub BsmPanel46_MouseClick(ByVal sender As BSMPanel, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BsmPanel46.MouseClick, BsmPanel47.MouseClick, BsmPanel48.MouseClick, BsmPanel49.MouseClick, BsmPanel50.MouseClick, BsmPanel51.MouseClick, BsmPanel52.MouseClick, BsmPanel53.MouseClick, BsmPanel54.MouseClick, BsmPanel55.MouseClick, BsmPanel56.MouseClick, BsmPanel57.MouseClick, BsmPanel58.MouseClick, BsmPanel59.MouseClick
         ' Same day-only shift as the start calendar, applied to JieShuTime.
         JieShuTime = JieShuTime.AddDays(sender.BSNumber - JieShuTime.Day)
 
         RaiseEvent BSGetDatetime(QiShiTime, JieShuTime)
     End Sub
 
-    Private Sub BsmPanel15_MouseDoubleClick(ByVal sender As BSMPanel, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BsmPanel15.DoubleClick, BsmPanel21.DoubleClick, BsmPanel20.DoubleClick, BsmPanel19.DoubleClick, BsmPanel18.DoubleClick, BsmPanel17.DoubleClick, BsmPanel16.DoubleClick, BsmPanel28.DoubleClick, BsmPanel27.DoubleClick, BsmPanel26.DoubleClick
+    Private Sub BsmPanel15_MouseDoubleClick(ByVal sender As BSMPanel, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BsmPanel15.DoubleClick, BsmPanel21.DoubleClick, BsmPanel20.DoubleClick, BsmPanel19.DoubleClick, BsmPanel18.DoubleClick, BsmPanel17.DoubleClick, BsmPanel16.DoubleClick, BsmPanel28.DoubleClick, BsmPanel27.DoubleClick, BsmPanel26.DoubleClick, BsmPanel22.DoubleClick, BsmPanel23.DoubleClick, BsmPanel24.DoubleClick, BsmPanel25.DoubleClick, BsmPanel29.DoubleClick, BsmPanel30.DoubleClick, BsmPanel31.DoubleClick, BsmPanel32.DoubleClick, BsmPanel33.DoubleClick, BsmPanel34.DoubleClick, BsmPanel35.DoubleClick, BsmPanel36.DoubleClick, BsmPanel37.DoubleClick, BsmPanel38.DoubleClick, BsmPanel39.DoubleClick, BsmPanel40.DoubleClick, BsmPanel41.DoubleClick, BsmPanel42.DoubleClick, BsmPanel43.DoubleClick, BsmPanel44.DoubleClick, BsmPanel45.DoubleClick
         QiShiTime = QiShiTime.AddDays(sender.BSNumber - QiShiTime.Day)
         RaiseEvent BSGetDatetime(QiShiTime, JieShuTime)
         ' The event is raised before Dispose so subscribers read the range while the control still
@@ -258,7 +258,7 @@ Partial Public Class BSTimeForm
         Me.Dispose()
     End Sub
 
-    Private Sub BsmPanel46_DoubleClick(ByVal sender As BSMPanel, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub BsmPanel46_DoubleClick(ByVal sender As BSMPanel, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BsmPanel46.DoubleClick, BsmPanel47.DoubleClick, BsmPanel48.DoubleClick, BsmPanel49.DoubleClick, BsmPanel50.DoubleClick, BsmPanel51.DoubleClick, BsmPanel52.DoubleClick, BsmPanel53.DoubleClick, BsmPanel54.DoubleClick, BsmPanel55.DoubleClick, BsmPanel56.DoubleClick, BsmPanel57.DoubleClick, BsmPanel58.DoubleClick, BsmPanel59.DoubleClick
         JieShuTime = JieShuTime.AddDays(sender.BSNumber - JieShuTime.Day)
         RaiseEvent BSGetDatetime(QiShiTime, JieShuTime)
         Me.Dispose()
