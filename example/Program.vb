@@ -20,7 +20,10 @@ Module Program
                                    AddHandler picker.BSGetDatetime, Sub(a, b) range.Text = a & " - " & b
                                    Call New SuperContextMenu.PoperContainer(picker).Show(pick.PointToScreen(New Point(0, pick.Height)))
                                End Sub
-        form.Controls.AddRange({ask, answer, combo, code, grid, pick, range})
+        Dim check As New BSCheckBoxX With {.Location = New Point(640, 12), .BSCheck = True}
+        Dim dots As New BSProgressBar With {.Location = New Point(640, 56), .Size = New Size(240, 20), .BSBackColor = Color.DodgerBlue}
+        dots.BSStart()
+        form.Controls.AddRange({ask, answer, combo, code, grid, pick, range, check, dots})
         Dim table As New DataTable
         table.Columns.Add("ID")
         table.Columns.Add("Name")

@@ -185,6 +185,9 @@ Public Class BS2020DataGridViewA
         ' Columns and data source are cleared first, so columns left from an earlier table do not
         ' carry over.
         myDataTable = BSTools.GetTableToTable(sender)
+        ' The check column goes in before binding, so it is column 0.
+        fuxuankuan()
+        DataGridView1.DataSource = myDataTable
         ShowPageAndNumber()
     End Sub
 

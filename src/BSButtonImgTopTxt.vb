@@ -67,10 +67,9 @@ Imports System.ComponentModel
                 likai.Enabled = False
 
                 Try
-                    ' Siblings are only cleared when Parent converts to a UserControl. Any other
-                    ' parent, or none, ends in the outer Catch with this button selected and the
-                    ' others unchanged.
-                    Dim myaa As UserControl = Me.Parent
+                    ' With no parent, the outer Catch leaves this button selected and the others
+                    ' unchanged.
+                    Dim myaa As Control = Me.Parent
                     For Each ctl As Control In myaa.Controls
                         Try
                             If TypeOf ctl Is BSButtonImgTopTxt Then

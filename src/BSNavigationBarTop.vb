@@ -462,7 +462,8 @@ Public Partial Class BSNavigationBarTop
 
 #Region "画图"
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-
+        ' The panel's background goes first, so the bar draws over it.
+        MyBase.OnPaint(e)
         Dim myrect = New Rectangle(0, 0, Me.Width, Me.Height)
 
         ' Both gradient colours are the same, so this fills with the current animated shade.
@@ -599,9 +600,6 @@ Public Partial Class BSNavigationBarTop
 
             e.Graphics.DrawLine(p, p1, p2)
         End If
-
-
-        MyBase.OnPaint(e)
     End Sub
 
 #End Region

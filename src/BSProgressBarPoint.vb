@@ -27,7 +27,7 @@ Public Class BSProgressBarPoint
      S1 = qishi_x + yidongsudu * (mytime / 1000)
      If chongzhi = False Then
        Try
-         e.Graphics.FillRectangle(New SolidBrush(mycolor), CSng(S1 + S2 + S3), CSng(0), CSng(daxiao.Height), CSng(daxiao.Width))
+         e.Graphics.FillRectangle(New SolidBrush(mycolor), CSng(S1 + S2 + S3), CSng(0), CSng(daxiao.Width), CSng(daxiao.Height))
        Catch ex As Exception
        End Try
      End If

@@ -87,6 +87,36 @@ Public Class GridTests
     End Sub
 
     <Fact>
+    Public Sub GridAShowsTicksAndDeletesRows()
+        Dim grid As New BS2020DataGridViewA With {.Dock = DockStyle.Fill, .BSTableStyle = BS2020DataGridViewA.TableStyle.Ddefault}
+        OnForm(Sub(f)
+                   grid.AddSetData(Table(5, "idDLb", "Name"))
+                   Dim dgv = Find(Of DataGridView)(grid, "DataGridView1")
+                   Dim rowCount = Find(Of Control)(grid, "BsButton4")
+                   Dim ticks = Function() Enumerable.Range(0, dgv.Rows.Count).Select(Function(i) Convert.ToBoolean(dgv.Rows(i).Cells("CheckBoxField").Value)).ToArray()
+                   Assert.Equal("5 Row", rowCount.Text)
+                   Assert.Equal("3", dgv.Rows(2).Cells("idDLb").Value.ToString())
+                   dgv.Rows(1).Cells("CheckBoxField").Value = True
+                   Find(Of Button)(grid, "BsButton8").PerformClick()
+                   Assert.Equal({True, False, True, True, True}, ticks())
+                   Find(Of Button)(grid, "BsButton7").PerformClick()
+                   Assert.Equal({True, True, True, True, True}, ticks())
+                   Find(Of Button)(grid, "BsButton8").PerformClick()
+                   dgv.Rows(1).Cells("CheckBoxField").Value = True
+                   dgv.Rows(3).Cells("CheckBoxField").Value = True
+
+                   Dim deleted As New List(Of Long)
+                   AddHandler grid.BSDeleteID, Sub(id, i)
+                                                   deleted.Add(id)
+                                                   grid.BSDeleteIDOK(id, i)
+                                               End Sub
+                   AnsweringOK(Sub() Find(Of Button)(grid, "BsButton9").PerformClick())
+                   Assert.Equal({4L, 2L}, deleted)
+                   Assert.Equal("3 Row", rowCount.Text)
+               End Sub, grid)
+    End Sub
+
+    <Fact>
     Public Sub TextBoxRaisesDownEnterAndFiltersByInputType()
         Dim box As New BSTextBox With {.InputType = BSTextBox.EditType.BSCurrency}
         OnForm(Sub(f)

@@ -546,11 +546,10 @@ Public Class BSLabels 'Inherit from the Button class
     Protected Overrides Sub OnKeyUp(ByVal e As KeyEventArgs)
         MyBase.OnKeyUp(e)
 
-        ' Releasing Space raises Click here directly, and the button returns to the resting look.
+        ' Releasing Space returns the button to the resting look; the base button raises Click.
         If e.KeyCode = Keys.Space Then
             _ControlState = EnumControlState.[Default]
             Me.Invalidate()
-            Me.OnClick(e)
         End If
     End Sub
 

@@ -289,7 +289,6 @@ Namespace BS.CG.WindowUI
 #End Region
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
-            MyBase.OnPaint(e)
             Dim _Width As Integer = If(Me.BorderWidth > 0, Me.BorderWidth, 0)
             Dim g As Graphics = e.Graphics
             GDIHelper.InitializeGraphics(g)
@@ -366,6 +365,8 @@ Namespace BS.CG.WindowUI
                 Dim p As New Pen(Me.BSSegmentingLineColor, 1)
                 e.Graphics.DrawLine(p, p1, p2)
             End If
+            ' Paint handlers draw last, over the background.
+            MyBase.OnPaint(e)
         End Sub
     End Class
 End Namespace

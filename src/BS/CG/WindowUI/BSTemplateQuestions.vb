@@ -510,9 +510,9 @@ Namespace BS.CG.WindowUI
             MyBase.OnKeyUp(e)
             If (e.KeyCode = Keys.Space) Then
                 _ControlState = EnumControlState.Default
+                ' Releasing Space raises Click in the base button; pressing it only shows the
+                ' pressed look.
                 Invalidate()
-                ' Releasing Space raises Click; pressing it only shows the pressed look.
-                Me.OnClick(e)
             End If
         End Sub
 

@@ -1,0 +1,126 @@
+Imports System.IO
+
+Public Class ToolsTests
+    Private Shared Function Numbers(n As Integer) As DataTable
+        Dim t As New DataTable
+        t.Columns.Add("N", GetType(Integer))
+        t.Columns.Add("Name")
+        For i = 0 To n - 1
+            t.Rows.Add(i, "r" & i)
+        Next
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub TableCopiesKeepColumnsAndCutPages()
+        Dim copy = BSTools.GetTableToTable(Numbers(3))
+        Assert.Equal({"N", "Name"}, copy.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
+        Assert.Equal("r2", copy.Rows(2)("Name"))
+        Assert.Equal({"10", "19"}, {BSTools.GetTableToTable(Numbers(25), 10, 10, 25).Rows(0)(0), BSTools.GetTableToTable(Numbers(25), 10, 10, 25).Rows(9)(0)})
+        Assert.Equal(5, BSTools.GetTableToTable(Numbers(25), 20, 10, 25).Rows.Count)
+
+        Dim dgv As New DataGridView With {.AllowUserToAddRows = False}
+        dgv.Columns.Add("a", "Header A")
+        dgv.Rows.Add("x")
+        dgv.Rows.Add("y")
+        Dim fromGrid = BSTools.GetDgvToTable(dgv)
+        Assert.Equal("Header A", fromGrid.Columns(0).ColumnName)
+        Assert.Equal({"x", "y"}, fromGrid.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()))
+    End Sub
+
+    <Fact>
+    Public Sub DatesInChineseAndTheirErrors()
+        Assert.Equal("星期天", BSTools.ConvertDayOfWeekToZh(DayOfWeek.Sunday))
+        Assert.Equal("星期三", BSTools.ConvertDayOfWeekToZh(DayOfWeek.Wednesday))
+        Assert.Equal(29, BSTools.DaysOfMonth("202402"))
+        Assert.Throws(Of FormatException)(Function() BSTools.DaysOfMonth("2024"))
+        Assert.Equal("2024-03-15", BSTools.ConvertStringtoFormateDate("20240315", BSTools.DateSplitType.English))
+        Assert.Equal("2024年03月15日", BSTools.ConvertStringtoFormateDate("20240315", BSTools.DateSplitType.Chinese))
+        Assert.Equal("2024年03月", BSTools.ConvertStringtoFormateDate("202403", BSTools.DateSplitType.Chinese))
+        Assert.ThrowsAny(Of Exception)(Function() BSTools.ConvertStringtoFormateDate("2024", BSTools.DateSplitType.English))
+    End Sub
+
+    <Fact>
+    Public Sub ValidatorsAcceptAndRefuse()
+        Assert.Equal({True, True, False, False, False}, {"12.5", "-35", "0.0", "abc", "."}.Select(AddressOf BSTools.IsNumber))
+        Assert.Equal({True, False}, {"-12", "1.2"}.Select(AddressOf BSTools.IsInteger))
+        Assert.Equal({True, False}, {"012", "12"}.Select(AddressOf BSTools.IsZeroInteger))
+        Assert.True(BSTools.IsMoney("12.34", False))
+        Assert.False(BSTools.IsMoney("12.345", False))
+        Assert.False(BSTools.IsMoney("-1.5", False))
+        Assert.True(BSTools.IsMoney("-1.5", True))
+        Assert.False(BSTools.IsMoney("１2", False))
+        Assert.Equal({True, False}, {"a@b.com", "ab"}.Select(AddressOf BSTools.IsValidEmail))
+        Assert.True(BSTools.IsValidMobileCode("13800138000"))
+        Assert.True(BSTools.IsValidURL("http://x.y"))
+        Assert.False(BSTools.IsValidPostCode("1000"))
+        Assert.True(BSTools.IsValidTel("010-1234"))
+        Assert.False(BSTools.IsIntegerChar("12a"))
+    End Sub
+
+    <Fact>
+    Public Sub AmountsInWordsAndGroups()
+        Assert.Equal("壹仟贰佰叁拾肆圆伍角陆分", BSTools.NumToRMBStr(1234.56))
+        Assert.Equal("壹仟零伍圆整", BSTools.NumToRMBStr(1005))
+        Assert.Equal("负壹佰圆整", BSTools.NumToRMBStr(-100))
+        Assert.Equal("给的钱太多了！", BSTools.NumToRMBStr(200000000000.0))
+        Assert.Equal("1,234,567.89", BSTools.StrToQianFenWei(1234567.891D))
+    End Sub
+
+    <Fact>
+    Public Sub HashesImagesAndBase64()
+        Assert.Equal("?" & Chr(1) & "P?<?O????}(?" & Chr(127) & "r", BSTools.Encrypt("abc"))
+        Dim file As String = Path.GetTempFileName()
+        IO.File.WriteAllText(file, "abc")
+        Assert.Equal("900150983cd24fb0d6963f7d28e17f72", BSMD5.Getmd5(file))
+        Assert.Equal("900150983cd24fb0d6963f7d28e17f72", BSMD5.Getstrmd5("abc"))
+        Assert.Equal("", BSMD5.Getmd5(file & ".none"))
+
+        Dim image As New Bitmap(3, 2)
+        image.SetPixel(1, 1, Color.Red)
+        Dim back = CType(BSTools.ByteToImage(BSTools.ImageToByte(image)), Bitmap)
+        Assert.Equal(New Size(3, 2), back.Size)
+        Assert.Equal(Color.Red.ToArgb(), back.GetPixel(1, 1).ToArgb())
+        Assert.Equal("AQID", BSTools.ConvertByteArrayToString({1, 2, 3}))
+        Assert.Equal({1, 2, 3}, BSTools.ConvertStringToByteArray("AQID"))
+    End Sub
+
+    <Fact>
+    Public Sub SoundsPlay()
+        Assert.True(BSMusic.Trueduang())
+        Assert.True(BSMusic.Errorduang())
+    End Sub
+
+    <Fact>
+    Public Sub TextEditFiltersTypingAndPastingAndCutsCurrency()
+        Dim box As New TextEdit With {.InputType = TextEdit.EditType.BSInteger, .MaxLength = 10}
+        OnForm(Sub(f)
+                   Dim typed = Function(c As Char)
+                                   Dim e As New KeyPressEventArgs(c)
+                                   Raise(box, "OnKeyPress", e)
+                                   Return Not e.Handled
+                               End Function
+                   Assert.True(typed("7"c))
+                   Assert.False(typed("x"c))
+                   Assert.True(typed("５"c))
+
+                   box.Text = "12"
+                   ' True: the paste is swallowed; False: it goes on to the text box.
+                   Dim swallowed = Function(text As String)
+                                       Clipboard.SetText(text)
+                                       box.SelectionStart = box.Text.Length
+                                       Dim m As Reflection.MethodInfo = GetType(TextEdit).GetMethod("ProcessCmdKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                                       Return CBool(m.Invoke(box, {New Message(), Keys.Control Or Keys.V}))
+                                   End Function
+                   Assert.True(swallowed("3a"))
+                   Assert.True(swallowed("123456789"))
+                   Assert.False(swallowed("34"))
+
+                   box.InputType = TextEdit.EditType.BSCurrency
+                   box.Text = "3.14159"
+                   Assert.Equal("3.14", box.Text)
+                   box.Text = "3.1"
+                   Assert.Equal("3.1", box.Text)
+               End Sub, box)
+    End Sub
+End Class
