@@ -1,17 +1,32 @@
 Public Class DialogTests
+    Private Shared Function Answer(dialog As Form, button As String) As DialogResult
+        Return ShowModal(dialog, Sub() Find(Of Button)(dialog, button).PerformClick())
+    End Function
+
     <Fact>
-    Public Sub ClosingButtonsGiveTheirAnswers()
-        Dim ok As New DBoxOK()
-        Assert.Equal(DialogResult.OK, ShowModal(ok, Sub() Find(Of Button)(ok, "BsButton1").PerformClick()))
-        Dim ts As New DBoxTS("t", "x")
-        Assert.Equal(DialogResult.OK, ShowModal(ts, Sub() Find(Of Button)(ts, "BsButton1").PerformClick()))
-        Dim err As New DBoxERR()
-        Assert.Equal(DialogResult.OK, ShowModal(err, Sub() Find(Of Button)(err, "BsButton1").PerformClick()))
-        Dim go As New DBoxGO()
-        Assert.Equal(DialogResult.OK, ShowModal(go, Sub() Find(Of Button)(go, "BsButton1").PerformClick()))
-        go = New DBoxGO()
-        Assert.Equal(DialogResult.No, ShowModal(go, Sub() Find(Of Button)(go, "BsButton2").PerformClick()))
-        Dim nw As New DBoxNEW()
-        Assert.Equal(DialogResult.No, ShowModal(nw, Sub() ClickAt(nw.BsImgAButton1)))
+    Public Sub OKClosesWithOK()
+        Assert.Equal(DialogResult.OK, Answer(New DBoxOK(), "BsButton1"))
+    End Sub
+
+    <Fact>
+    Public Sub NoticeClosesWithOK()
+        Assert.Equal(DialogResult.OK, Answer(New DBoxTS("t", "x"), "BsButton1"))
+    End Sub
+
+    <Fact>
+    Public Sub ErrorClosesWithOK()
+        Assert.Equal(DialogResult.OK, Answer(New DBoxERR(), "BsButton1"))
+    End Sub
+
+    <Fact>
+    Public Sub ConfirmGivesOKOrNo()
+        Assert.Equal(DialogResult.OK, Answer(New DBoxGO(), "BsButton1"))
+        Assert.Equal(DialogResult.No, Answer(New DBoxGO(), "BsButton2"))
+    End Sub
+
+    <Fact>
+    Public Sub NewClosesWithNoFromItsImageButton()
+        Dim dialog As New DBoxNEW()
+        Assert.Equal(DialogResult.No, ShowModal(dialog, Sub() ClickAt(dialog.BsImgAButton1)))
     End Sub
 End Class

@@ -125,14 +125,9 @@ Public Class GridTests
                    PressEnter(box)
                    Assert.True(entered)
                    Dim inner = box.Controls.OfType(Of TextEdit).First()
-                   Dim typed = Function(c As Char)
-                                   Dim e As New KeyPressEventArgs(c)
-                                   Raise(inner, "OnKeyPress", e)
-                                   Return Not e.Handled
-                               End Function
-                   Assert.True(typed("5"c))
-                   Assert.False(typed("-"c))
-                   Assert.False(typed("a"c))
+                   Assert.True(Accepts(inner, "5"c))
+                   Assert.False(Accepts(inner, "-"c))
+                   Assert.False(Accepts(inner, "a"c))
                End Sub, box)
     End Sub
 End Class

@@ -95,14 +95,9 @@ Public Class ToolsTests
     Public Sub TextEditFiltersTypingAndPastingAndCutsCurrency()
         Dim box As New TextEdit With {.InputType = TextEdit.EditType.BSInteger, .MaxLength = 10}
         OnForm(Sub(f)
-                   Dim typed = Function(c As Char)
-                                   Dim e As New KeyPressEventArgs(c)
-                                   Raise(box, "OnKeyPress", e)
-                                   Return Not e.Handled
-                               End Function
-                   Assert.True(typed("7"c))
-                   Assert.False(typed("x"c))
-                   Assert.True(typed("５"c))
+                   Assert.True(Accepts(box, "7"c))
+                   Assert.False(Accepts(box, "x"c))
+                   Assert.True(Accepts(box, "５"c))
 
                    box.Text = "12"
                    ' True: the paste is swallowed; False: it goes on to the text box.

@@ -32,6 +32,13 @@ Friend Module UI
         ctrl.GetType().GetMethod(onMethod, flags, Nothing, {e.GetType()}, Nothing).Invoke(ctrl, {e})
     End Sub
 
+    ''' <summary>Whether the box lets the typed character through.</summary>
+    Public Function Accepts(box As Control, c As Char) As Boolean
+        Dim e As New KeyPressEventArgs(c)
+        Raise(box, "OnKeyPress", e)
+        Return Not e.Handled
+    End Function
+
     ''' <summary>A click at (x, y): down, up, Click and MouseClick, in Windows' order.</summary>
     Public Sub ClickAt(ctrl As Control, Optional x As Integer = 5, Optional y As Integer = 5, Optional button As MouseButtons = MouseButtons.Left)
         Dim e As New MouseEventArgs(button, 1, x, y, 0)
