@@ -16,7 +16,8 @@ Public Class ToolsTests
         Dim copy = BSTools.GetTableToTable(Numbers(3))
         Assert.Equal({"N", "Name"}, copy.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
         Assert.Equal("r2", copy.Rows(2)("Name"))
-        Assert.Equal({"10", "19"}, {BSTools.GetTableToTable(Numbers(25), 10, 10, 25).Rows(0)(0), BSTools.GetTableToTable(Numbers(25), 10, 10, 25).Rows(9)(0)})
+        Dim page = BSTools.GetTableToTable(Numbers(25), 10, 10, 25)
+        Assert.Equal({"10", "19"}, {page.Rows(0)(0), page.Rows(9)(0)})
         Assert.Equal(5, BSTools.GetTableToTable(Numbers(25), 20, 10, 25).Rows.Count)
 
         Dim dgv As New DataGridView With {.AllowUserToAddRows = False}
