@@ -399,10 +399,13 @@ Public Class BS2020DataGridView
             '应该先检查附加到Data的是否为一行数据.
             If (e.Data.GetDataPresent(GetType(DataGridViewRow))) Then
                 Dim itemToMove As DataGridViewRow = CType(e.Data.GetData(GetType(DataGridViewRow)), DataGridViewRow)
-                ' The row is taken out first and then reinserted at the target index.
-                DataGridView1.Rows.Remove(itemToMove)
+                ' The row's data is taken out of the bound table first and then reinserted at the target index.
+                Dim table As DataTable = DataGridView1.DataSource
+                Dim moved As DataRow = table.NewRow()
+                moved.ItemArray = table.Rows(itemToMove.Index).ItemArray
+                table.Rows.RemoveAt(itemToMove.Index)
                 selectionIdx = newIdx
-                DataGridView1.Rows.Insert(newIdx, itemToMove)
+                table.Rows.InsertAt(moved, newIdx)
                 DataGridView1.Rows(0).Cells(0).Selected = False
                 DataGridView1.Rows(newIdx).Selected = True
             End If

@@ -284,12 +284,15 @@ Public Class BS2020DataGridViewA
 
             If e.Data.GetDataPresent(GetType(DataGridViewRow)) Then
                 Dim row As DataGridViewRow = DirectCast(e.Data.GetData(GetType(DataGridViewRow)), DataGridViewRow)
-                ' index was measured before the removal, so a row dragged down lands after its
-                ' target and one dragged up lands before it. For rows A B C D E, dropping B on D
-                ' gives A C D B E, and dropping D on B gives A D B C E.
-                Me.DataGridView1.Rows.Remove(row)
+                ' The row's data moves within the bound table. index was measured before the removal,
+                ' so a row dragged down lands after its target and one dragged up lands before it.
+                ' For rows A B C D E, dropping B on D gives A C D B E, and dropping D on B gives A D B C E.
+                Dim table As DataTable = Me.DataGridView1.DataSource
+                Dim moved As DataRow = table.NewRow()
+                moved.ItemArray = table.Rows(row.Index).ItemArray
+                table.Rows.RemoveAt(row.Index)
                 Me.selectionIdx = index
-                Me.DataGridView1.Rows.Insert(index, row)
+                table.Rows.InsertAt(moved, index)
                 Me.DataGridView1.Rows(0).Cells(0).Selected = False
                 Me.DataGridView1.Rows(index).Selected = True
             End If

@@ -436,11 +436,14 @@ Public Class BS2020DataGridViewB
             If idx < 0 Then Return
             If e.Data.GetDataPresent(GetType(DataGridViewRow)) Then
                 Dim rowToMove As DataGridViewRow = CType(e.Data.GetData(GetType(DataGridViewRow)), DataGridViewRow)
-                ' The target index is taken before the removal, so it refers to the list as it was
-                ' before the row left.
-                DataGridView1.Rows.Remove(rowToMove)
+                ' The row's data moves within the bound table. The target index is taken before the
+                ' removal, so it refers to the list as it was before the row left.
+                Dim table As DataTable = DataGridView1.DataSource
+                Dim moved As DataRow = table.NewRow()
+                moved.ItemArray = table.Rows(rowToMove.Index).ItemArray
+                table.Rows.RemoveAt(rowToMove.Index)
                 selectionIdx = idx
-                DataGridView1.Rows.Insert(idx, rowToMove)
+                table.Rows.InsertAt(moved, idx)
                 DataGridView1.Rows(0).Cells(0).Selected = False
                 DataGridView1.Rows(idx).Selected = True
             End If
