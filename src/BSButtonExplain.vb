@@ -454,10 +454,10 @@ Public Class BSButtonExplain
         If Me.BSColorG > Me.BSBackColor.G Then Me.BSColorG = Me.BSBackColor.G
         Me.BSColorB = Me.BSColorB + BSColorLong
         If Me.BSColorB > Me.BSBackColor.B Then Me.BSColorB = Me.BSBackColor.B
-        ' Lightening ends as soon as any channel is back at the base value. The clamps above keep
+        ' Lightening ends once every channel is back at the base value. The clamps above keep
         ' every channel from passing the base.
-        If Me.BSBackColor.R - Me.BSColorR <= 0 Or _
-        Me.BSBackColor.G - Me.BSColorG <= 0 Or _
+        If Me.BSBackColor.R - Me.BSColorR <= 0 And _
+        Me.BSBackColor.G - Me.BSColorG <= 0 And _
         Me.BSBackColor.B - Me.BSColorB <= 0 Then
             Me.likai.Enabled = False
         ElseIf Me.BSColorR = Me.BSBackColor.R And Me.BSColorG = Me.BSBackColor.G And Me.BSColorB = Me.BSBackColor.B Then

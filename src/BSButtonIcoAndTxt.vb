@@ -478,8 +478,8 @@ Imports System.ComponentModel.Design
 #Region "离开动画时钟"
 
     ''' <summary>
-    ''' Raises each channel by BSColorLong, clamped to BSBackColor. It stops as soon as any one
-    ''' channel is back at its base value.
+    ''' Raises each channel by BSColorLong, clamped to BSBackColor. It stops once all three
+    ''' channels are back at their base values.
     ''' </summary>
     Private Sub likai_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles likai.Tick
 
@@ -490,7 +490,7 @@ Imports System.ComponentModel.Design
         BSColorB = BSColorB + BSColorLong
         If BSColorB > Me.BSBackColor.B Then BSColorB = Me.BSBackColor.B
 
-        If Me.BSBackColor.R - BSColorR <= 0 Or Me.BSBackColor.G - BSColorG <= 0 Or Me.BSBackColor.B - BSColorB <= 0 Then
+        If Me.BSBackColor.R - BSColorR <= 0 And Me.BSBackColor.G - BSColorG <= 0 And Me.BSBackColor.B - BSColorB <= 0 Then
             Me.likai.Enabled = False
         ElseIf BSColorR = Me.BSBackColor.R And BSColorG = Me.BSBackColor.G And BSColorB = Me.BSBackColor.B Then
             Me.likai.Enabled = False

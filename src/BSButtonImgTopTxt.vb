@@ -462,9 +462,9 @@ Public Property BSIcoSize() As Size
         If Me.BSColorG > Me.BSBackColor.G Then Me.BSColorG = Me.BSBackColor.G
         Me.BSColorB = Me.BSColorB + Me.BSColorLong
         If Me.BSColorB > Me.BSBackColor.B Then Me.BSColorB = Me.BSBackColor.B
-        ' Stops as soon as any channel is back at its BSBackColor value. The clamps above keep a
+        ' Stops once all channels are back at their BSBackColor values. The clamps above keep a
         ' channel from passing it.
-        If Me.BSBackColor.R - BSColorR <= 0 Or Me.BSBackColor.G - BSColorG <= 0 Or Me.BSBackColor.B - BSColorB <= 0 Then Me.likai.Enabled = False Else If BSColorR = Me.BSBackColor.R And BSColorG = Me.BSBackColor.G And BSColorB = Me.BSBackColor.B Then Me.likai.Enabled = False
+        If Me.BSBackColor.R - BSColorR <= 0 And Me.BSBackColor.G - BSColorG <= 0 And Me.BSBackColor.B - BSColorB <= 0 Then Me.likai.Enabled = False Else If BSColorR = Me.BSBackColor.R And BSColorG = Me.BSBackColor.G And BSColorB = Me.BSBackColor.B Then Me.likai.Enabled = False
         Me.Refresh()
     End Sub
 

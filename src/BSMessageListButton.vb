@@ -609,9 +609,9 @@ Partial Public Class BSMessageListButton
         End If
 
 
-        ' Stops as soon as any one channel is back at the base value. From 249 with step 2 it runs
-        ' 251, 253, 255 and stops. A base channel of 0 stops this timer after its first tick.
-        If BSBackColor.R - BSColorR <= 0 Or BSBackColor.G - BSColorG <= 0 Or BSBackColor.B - BSColorB <= 0 Then
+        ' Stops once all three channels are back at the base value. From 249 with step 2 it runs
+        ' 251, 253, 255 and stops.
+        If BSBackColor.R - BSColorR <= 0 And BSBackColor.G - BSColorG <= 0 And BSBackColor.B - BSColorB <= 0 Then
             likai.Enabled = False
         ElseIf BSColorR = BSBackColor.R And BSColorG = BSBackColor.G And BSColorB = BSBackColor.B Then
             likai.Enabled = False

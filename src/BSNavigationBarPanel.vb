@@ -435,9 +435,9 @@ Public Class BSNavigationBarPanel
             BSColorB = BSBackColor.B
         End If
 
-        ' The timer stops as soon as any one channel is back at its base value.
-        If BSBackColor.R - BSColorR <= 0 Or _
-            BSBackColor.G - BSColorG <= 0 Or _
+        ' The timer stops once all three channels are back at their base values.
+        If BSBackColor.R - BSColorR <= 0 And _
+            BSBackColor.G - BSColorG <= 0 And _
             BSBackColor.B - BSColorB <= 0 Then
             likai.Enabled = False
         ElseIf BSColorR = BSBackColor.R And BSColorG = BSBackColor.G And BSColorB = BSBackColor.B Then

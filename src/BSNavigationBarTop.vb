@@ -79,15 +79,14 @@ Public Partial Class BSNavigationBarTop
 
 
             ' Expanding collapses every other BSNavigationBarTop under the same parent. The
-            ' recursion stops because the False branch never touches siblings. If the parent is
-            ' not a Panel, the cast fails, the error is swallowed and the siblings stay open.
+            ' recursion stops because the False branch never touches siblings.
             If _BSZhangKai Then
                 '展开下拉
 
                 '自动隐藏其他使用本控件的
 
                 Try
-                    Dim pp As Panel = Me.Parent
+                    Dim pp As Control = Me.Parent
                     For Each cons As Control In pp.Controls
 
                         Try

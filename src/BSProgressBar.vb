@@ -27,9 +27,9 @@ Public Class BSProgressBar : Inherits BS.CG.WindowUI.BSPanel
      For i = 0 To mypoint.Length - 1
        mypoint(i).ShowPoint(e, mytime, i, Me.Width, Me.Height, BSBackColor, BSSize)
      Next
-     ' chongzhijishu is Shared, so it counts dots past the right edge across every instance. At
-     ' four the clock and all dots restart.
-     If BSProgressBarPoint.chongzhijishu >= 4 Then
+     ' Each dot counts itself once past the right edge. When four of this bar's dots are past
+     ' it, the clock and all dots restart.
+     If mypoint.Sum(Function(p) p.chongzhijishu) >= 4 Then
        mytime = 0
        For i = 0 To mypoint.Length - 1
          mypoint(i).ChushiHua()

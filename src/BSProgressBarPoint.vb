@@ -8,7 +8,7 @@ Public Class BSProgressBarPoint
    Dim S2 As Single = 0
    Dim S3 As Single = 0
    Private chongzhi As Boolean = False
-   Public Shared chongzhijishu As Long = 0
+   Public chongzhijishu As Long = 0
    Public Sub New(ByVal xuhao As Single)
      myxuhao = xuhao
      ' Dot i starts 30*i px left of zero, so dot 4 starts at -120.
@@ -40,7 +40,7 @@ Public Class BSProgressBarPoint
      S1 = 0
      S2 = 0
      S3 = 0
-     ' This also clears the shared count for every dot.
+     ' This also clears this dot's count.
      chongzhijishu = 0
      chongzhi = False
    End Sub

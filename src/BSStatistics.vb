@@ -443,9 +443,9 @@ Public Class BSStatistics
         BSColorB = BSColorB + BSColorLong
         If BSColorB > BSBackColor.B Then BSColorB = BSBackColor.B
 
-        ' Brightening stops as soon as any one channel is back at its base value, since each
+        ' Brightening stops once all three channels are back at their base values, since each
         ' channel is clamped to BSBackColor just above.
-        If BSBackColor.R - BSColorR <= 0 Or BSBackColor.G - BSColorG <= 0 Or BSBackColor.B - BSColorB <= 0 Then
+        If BSBackColor.R - BSColorR <= 0 And BSBackColor.G - BSColorG <= 0 And BSBackColor.B - BSColorB <= 0 Then
             likai.Enabled = False
         ElseIf BSColorR = BSBackColor.R And BSColorG = BSBackColor.G And BSColorB = BSBackColor.B Then
             likai.Enabled = False

@@ -112,7 +112,7 @@ Partial Public Class BSTools
         Dim ErrorDotReg As New System.Text.RegularExpressions.Regex("^[.]{1}$")
         Dim ErrorAllZeroReg As New System.Text.RegularExpressions.Regex("^[0.]{1,}$")
         Dim d1 As String = "((-){1,1})?[1-9]+\d*"
-        Dim d2 As String = "(\.{1,1})?\d+"
+        Dim d2 As String = "(\.{1,1}\d+)?"
         Dim FloatReg As New System.Text.RegularExpressions.Regex("^" & d1 & "" & d2 & "$")
 
         If NotNumberReg.IsMatch(strNumber) Then
@@ -205,7 +205,7 @@ Partial Public Class BSTools
                     Else
                         '如果包含小数
                         Dim index As Integer = strMoney.IndexOf(".")
-                        If strMoney.Substring(1, index).Length > 16 Then
+                        If strMoney.Substring(1, index - 1).Length > 16 Then
                             Return False
                         Else
                             Return True
@@ -300,9 +300,7 @@ Partial Public Class BSTools
     End Function
 
     Public Shared Function MonthDiff(ByVal StartDate As DateTime, ByVal EndDate As DateTime) As Decimal
-        Dim diffSpan As New TimeSpan
-        diffSpan = (StartDate - EndDate).Duration
-        Return diffSpan.Days
+        Return Math.Abs((EndDate.Year - StartDate.Year) * 12 + EndDate.Month - StartDate.Month)
     End Function
 
     Public Shared Function DateDiff(ByVal StartDate As DateTime, ByVal EndDate As DateTime) As Integer

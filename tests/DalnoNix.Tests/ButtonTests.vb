@@ -10,11 +10,11 @@ Public Class ButtonTests
     End Function
 
     ''' <summary>Hovering darkens the pixel at (x, y); leaving brings it back.</summary>
-    Private Shared Sub HoverFades(ctrl As Control, x As Integer, y As Integer)
+    Friend Shared Sub HoverFades(ctrl As Control, x As Integer, y As Integer)
         Dim rest As Color = PixelAt(ctrl, x, y)
         Raise(ctrl, "OnMouseEnter", EventArgs.Empty)
         Pump(400)
-        Assert.True(PixelAt(ctrl, x, y).R < rest.R, ctrl.GetType().Name & " does not darken")
+        Assert.True(PixelAt(ctrl, x, y).B < rest.B, ctrl.GetType().Name & " does not darken")
         Raise(ctrl, "OnMouseLeave", EventArgs.Empty)
         Pump(400)
         Assert.Equal(rest, PixelAt(ctrl, x, y))
@@ -68,10 +68,11 @@ Public Class ButtonTests
     End Sub
 
     <Fact>
-    Public Sub ButtonsFadeOnHover()
-        Dim explain As New BSButtonExplain
-        Dim icoAndTxt As New BSButtonIcoAndTxt With {.Location = New Point(0, 100)}
-        Dim imgTopTxt As New BSButtonImgTopTxt With {.Location = New Point(0, 200)}
+    Public Sub ButtonsFadeOnHoverAndBackFromABaseWithAZeroChannel()
+        Dim blue As Color = Color.FromArgb(0, 120, 215)
+        Dim explain As New BSButtonExplain With {.BSBackColor = blue}
+        Dim icoAndTxt As New BSButtonIcoAndTxt With {.Location = New Point(0, 100), .BSBackColor = blue}
+        Dim imgTopTxt As New BSButtonImgTopTxt With {.Location = New Point(0, 200), .BSBackColor = blue}
         Dim imgAuto As New BSButtonImgAuto With {.Location = New Point(300, 0)}
         OnForm(Sub(f)
                    HoverFades(explain, 2, 2)

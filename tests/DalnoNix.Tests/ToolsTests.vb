@@ -34,6 +34,7 @@ Public Class ToolsTests
         Assert.Equal("星期天", BSTools.ConvertDayOfWeekToZh(DayOfWeek.Sunday))
         Assert.Equal("星期三", BSTools.ConvertDayOfWeekToZh(DayOfWeek.Wednesday))
         Assert.Equal(29, BSTools.DaysOfMonth("202402"))
+        Assert.Equal({2D, 12D}, {BSTools.MonthDiff(#1/1/2024#, #3/1/2024#), BSTools.MonthDiff(#1/1/2024#, #1/1/2023#)})
         Assert.Throws(Of FormatException)(Function() BSTools.DaysOfMonth("2024"))
         Assert.Equal("2024-03-15", BSTools.ConvertStringtoFormateDate("20240315", BSTools.DateSplitType.English))
         Assert.Equal("2024年03月15日", BSTools.ConvertStringtoFormateDate("20240315", BSTools.DateSplitType.Chinese))
@@ -43,13 +44,14 @@ Public Class ToolsTests
 
     <Fact>
     Public Sub ValidatorsAcceptAndRefuse()
-        Assert.Equal({True, True, False, False, False}, {"12.5", "-35", "0.0", "abc", "."}.Select(AddressOf BSTools.IsNumber))
+        Assert.Equal({True, True, True, True, False, False, False}, {"12.5", "-35", "5", "-7", "0.0", "abc", "."}.Select(AddressOf BSTools.IsNumber))
         Assert.Equal({True, False}, {"-12", "1.2"}.Select(AddressOf BSTools.IsInteger))
         Assert.Equal({True, False}, {"012", "12"}.Select(AddressOf BSTools.IsZeroInteger))
         Assert.True(BSTools.IsMoney("12.34", False))
         Assert.False(BSTools.IsMoney("12.345", False))
         Assert.False(BSTools.IsMoney("-1.5", False))
         Assert.True(BSTools.IsMoney("-1.5", True))
+        Assert.True(BSTools.IsMoney("-1234567890123456.5", True))
         Assert.False(BSTools.IsMoney("１2", False))
         Assert.Equal({True, False}, {"a@b.com", "ab"}.Select(AddressOf BSTools.IsValidEmail))
         Assert.True(BSTools.IsValidMobileCode("13800138000"))
