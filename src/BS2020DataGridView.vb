@@ -319,7 +319,7 @@ Public Class BS2020DataGridView
 
     '全选.
     Private Sub BsButton7_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BsButton7.Click
-        Dim rowcount As Integer = Convert.ToInt16(DataGridView1.Rows.Count.ToString()) '获取总行数
+        Dim rowcount As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString()) '获取总行数
         For i As Integer = 0 To rowcount - 1 Step 1 '在总行数之间进行循环
             ' Needs the CheckU column, which exists only when BSShowCheck is on. These buttons are
             ' hidden otherwise.
@@ -333,7 +333,7 @@ Public Class BS2020DataGridView
 
     '反选.
     Private Sub BsButton8_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BsButton8.Click
-        Dim rowcount As Integer = Convert.ToInt16(DataGridView1.Rows.Count.ToString()) '获取总行数
+        Dim rowcount As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString()) '获取总行数
         For i As Integer = 0 To rowcount - 1 Step 1 '在总行数之间进行循环
             Dim chk As DataGridViewCheckBoxCell = DataGridView1.Rows(i).Cells("CheckU")   '取第i行第1列
             Dim tmp As Boolean = Convert.ToBoolean(chk.Value) '读取该行第1列的值
@@ -435,7 +435,8 @@ Public Class BS2020DataGridView
         Try
             ' Any click in a row toggles that row's check box. Without the CheckU column the
             ' lookup throws and the click is ignored.
-            Dim k As Integer = DataGridView1.CurrentCell.RowIndex   ' 找到我点击了几行
+            ' A click on a column header (row -1) throws here and is ignored too.
+            Dim k As Integer = e.RowIndex   ' 找到我点击了几行
             Dim chk As DataGridViewCheckBoxCell = DataGridView1.Rows(k).Cells("CheckU")   '取第i行第1列
             chk.Value = Not chk.Value
         Catch ex As Exception
@@ -491,10 +492,11 @@ Public Class BS2020DataGridView
     '删除数据.含ID.
     Public Event BSDeleteID(ByVal id As Long, ByVal index As Integer)
     Public Sub BSDeleteIDOK(ByVal id As Long, ByVal index As Integer)
+        ' The grid row's place in the page's table, which a sort of the grid does not change.
+        Dim pageIndex As Integer = CType(DataGridView1.DataSource, DataTable).Rows.IndexOf(CType(DataGridView1.Rows(index).DataBoundItem, DataRowView).Row)
         DataGridView1.Rows.RemoveAt(index)
-        ' Maps the grid row back to the full table by adding the rows of the earlier pages. For
-        ' example, on page 3 with 20 per page, grid row 5 is table row 45. This holds only while
-        ' the grid rows are in the same order as the table slice.
-        myDataTable.Rows.RemoveAt(index + (CurrentPage - 1) * PageNumber)
+        ' Maps the page row back to the full table by adding the rows of the earlier pages. For
+        ' example, on page 3 with 20 per page, page row 5 is table row 45.
+        myDataTable.Rows.RemoveAt(pageIndex + (CurrentPage - 1) * PageNumber)
     End Sub
 End Class

@@ -197,11 +197,11 @@ Public Class BS2020DataGridViewA
     Public Sub ShowPageAndNumber()
         ' The count is taken from the grid rows. The preset styles turn off AllowUserToAddRows so
         ' that the blank new-row line is not counted.
-        BsButton4.Text = Convert.ToInt16(DataGridView1.Rows.Count.ToString).ToString + " Row"
+        BsButton4.Text = Convert.ToInt32(DataGridView1.Rows.Count.ToString).ToString + " Row"
     End Sub
 
     Private Sub BsButton7_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BsButton7.Click
-        Dim rowNum As Integer = Convert.ToInt16(DataGridView1.Rows.Count.ToString)
+        Dim rowNum As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString)
         For i As Integer = 0 To rowNum - 1
             ' Every row must have a checkbox cell in a column named "CheckBoxField", as added by
             ' fuxuankuan, or the cast fails. An unset value counts as unchecked.
@@ -214,7 +214,7 @@ Public Class BS2020DataGridViewA
     End Sub
 
     Private Sub BsButton8_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BsButton8.Click
-        Dim rowNum As Integer = Convert.ToInt16(DataGridView1.Rows.Count.ToString)
+        Dim rowNum As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString)
         For i As Integer = 0 To rowNum - 1
             Dim CheckBoxCell As DataGridViewCheckBoxCell = DirectCast(DataGridView1.Rows(i).Cells("CheckBoxField"), DataGridViewCheckBoxCell)
             Dim value As Boolean = Convert.ToBoolean(CheckBoxCell.Value)
@@ -435,33 +435,37 @@ Public Class BS2020DataGridViewA
             Dim p2 As New Point(Me.Width - 1, 0)
             Dim pen As New Pen(BSSegmentingLineColor, 1.0F)
             e.Graphics.DrawLine(pen, p1, p2)
+            pen.Dispose()
         End If
         If (BSFrameButton) Then
             Dim p1 As New Point(0, Me.Height - 1)
             Dim p2 As New Point(Me.Width - 1, Me.Height - 1)
             Dim pen As New Pen(BSSegmentingLineColor, 1.0F)
             e.Graphics.DrawLine(pen, p1, p2)
+            pen.Dispose()
         End If
         If (BSFrameLeft) Then
             Dim p1 As New Point(0, 0)
             Dim p2 As New Point(0, Me.Height - 1)
             Dim pen As New Pen(BSSegmentingLineColor, 1.0F)
             e.Graphics.DrawLine(pen, p1, p2)
+            pen.Dispose()
         End If
         If (BSFrameRight) Then
             Dim p1 As New Point(Me.Width - 1, 0)
             Dim p2 As New Point(Me.Width - 1, Me.Height - 1)
             Dim pen As New Pen(BSSegmentingLineColor, 1.0F)
             e.Graphics.DrawLine(pen, p1, p2)
+            pen.Dispose()
         End If
     End Sub
 
     Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         Try
 
-            ' Any failure here is ignored, such as having no current cell or no "CheckBoxField"
-            ' column.
-            Dim index As Integer = DataGridView1.CurrentCell.RowIndex
+            ' Any failure here is ignored, such as a click on a column header (row -1) or no
+            ' "CheckBoxField" column.
+            Dim index As Integer = e.RowIndex
             Dim cbox As DataGridViewCheckBoxCell = DirectCast(Me.DataGridView1.Rows(index).Cells("CheckBoxField"), DataGridViewCheckBoxCell)
             ' Clicking any cell in a row flips that row's checkbox.
             cbox.Value = Not cbox.Value

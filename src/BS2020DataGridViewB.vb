@@ -349,7 +349,7 @@ Public Class BS2020DataGridViewB
     Private Sub BsButton7_Click(sender As Object, e As EventArgs) Handles BsButton7.Click
         '总行数
 
-        Dim num As Integer = Convert.ToInt16(DataGridView1.Rows.Count.ToString())
+        Dim num As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString())
         Dim i As Integer
         For i = 0 To num - 1
             ' Only rows of the current page exist in the grid, so select-all and invert affect
@@ -368,7 +368,7 @@ Public Class BS2020DataGridViewB
     Private Sub BsButton8_Click(sender As Object, e As EventArgs) Handles BsButton8.Click
         '总行数
 
-        Dim num As Integer = Convert.ToInt16(DataGridView1.Rows.Count.ToString())
+        Dim num As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString())
         Dim i As Integer
         For i = 0 To num - 1
             Dim checkCell As DataGridViewCheckBoxCell = DataGridView1.Rows(i).Cells("XUANZHOng")
@@ -575,6 +575,7 @@ Public Class BS2020DataGridViewB
             Dim po2 As New Point(Me.Width - 1, 0)
             Dim p As New Pen(BSSegmentingLineColor, 1)
             e.Graphics.DrawLine(p, po1, po2)
+            p.Dispose()
         End If
 
         If BSFrameButton Then
@@ -583,6 +584,7 @@ Public Class BS2020DataGridViewB
             Dim po2 As New Point(Me.Width - 1, Me.Height - 1)
             Dim p As New Pen(BSSegmentingLineColor, 1)
             e.Graphics.DrawLine(p, po1, po2)
+            p.Dispose()
         End If
 
         If BSFrameLeft Then
@@ -590,6 +592,7 @@ Public Class BS2020DataGridViewB
             Dim po2 As New Point(0, Me.Height - 1)
             Dim p As New Pen(BSSegmentingLineColor, 1)
             e.Graphics.DrawLine(p, po1, po2)
+            p.Dispose()
         End If
 
         If BSFrameRight Then
@@ -597,17 +600,18 @@ Public Class BS2020DataGridViewB
             Dim po2 As New Point(Me.Width - 1, Me.Height - 1)
             Dim p As New Pen(BSSegmentingLineColor, 1)
             e.Graphics.DrawLine(p, po1, po2)
+            p.Dispose()
         End If
     End Sub
 
     ''' <summary>
     ''' The grid is ReadOnly, so clicking a checkbox does not change it by itself; this handler
-    ''' toggles the tick of the current row on a click in any cell. The Try absorbs the case where
-    ''' there is no current cell or no checkbox column.
+    ''' toggles the tick of the clicked row on a click in any cell. The Try absorbs a click on a
+    ''' column header (row -1) and the case where there is no checkbox column.
     ''' </summary>
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         Try
-            Dim i As Integer = DataGridView1.CurrentCell.RowIndex
+            Dim i As Integer = e.RowIndex
 
             Dim checkCell As DataGridViewCheckBoxCell = DataGridView1.Rows(i).Cells("XUANZHOng")
             checkCell.Value = Not checkCell.Value

@@ -302,6 +302,7 @@ Public Class BSButtonExplain
             Drawing2D.LinearGradientMode.Horizontal)  '线性渐变模式 
 
             e.Graphics.FillRectangle(BackgroundColor, BackgroundColorFrom) '填充渐变色 
+            BackgroundColor.Dispose()
 
             Dim Rect As New Rectangle(20, 20, 20, 20)
             DALNONIXWin.ImageDrawRect.DrawRect(e.Graphics, My.Resources.dalnonix_skin, Me.ClientRectangle, Rectangle.FromLTRB(Rect.X, Rect.Y, Rect.Width, Rect.Height), 1, 1)
@@ -319,6 +320,7 @@ Public Class BSButtonExplain
             Drawing2D.LinearGradientMode.Horizontal)  '线性渐变模式 
 
             e.Graphics.FillRectangle(BackgroundColor, BackgroundColorFrom) '填充渐变色 
+            BackgroundColor.Dispose()
 
 
         End If

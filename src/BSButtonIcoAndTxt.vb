@@ -289,14 +289,16 @@ Imports System.ComponentModel.Design
     Private Sub BSNavigationButton_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
 
         ' Only one timer runs at a time, so the enter and leave fades never fight over the
-        ' channels.
+        ' channels. An active button is already highlighted.
+        If _IsJiaoDian Then Return
         Me.jinru.Enabled = True
         Me.likai.Enabled = False
 
     End Sub
 
     Private Sub BSNavigationButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
-
+        ' An active button (IsJiaoDian) keeps its highlight when the mouse leaves.
+        If _IsJiaoDian Then Return
         Me.jinru.Enabled = False
         Me.likai.Enabled = True
     End Sub
@@ -341,6 +343,7 @@ Imports System.ComponentModel.Design
             ' Start and end colors are identical, so the gradient brush paints a solid fill.
             Dim brush As New Drawing2D.LinearGradientBrush(rect, Color.FromArgb(Me.BSColorA, Me.BSColorR, Me.BSColorG, Me.BSColorB), Color.FromArgb(Me.BSColorA, Me.BSColorR, Me.BSColorG, Me.BSColorB), Drawing2D.LinearGradientMode.Horizontal)
             e.Graphics.FillRectangle(brush, rect)
+            brush.Dispose()
             Dim MyRect As New Rectangle(20, 20, 20, 20)
             DalnoNix.DALNONIXWin.ImageDrawRect.DrawRect(e.Graphics, My.Resources.dalnonix_skin, Me.ClientRectangle, Rectangle.FromLTRB(MyRect.X, MyRect.Y, MyRect.Width, MyRect.Height), 1, 1)
         Else
@@ -348,6 +351,7 @@ Imports System.ComponentModel.Design
 
             Dim brush2 As New Drawing2D.LinearGradientBrush(rect2, Color.FromArgb(Me.BSColorA, Me.BSColorR, Me.BSColorG, Me.BSColorB), Color.FromArgb(Me.BSColorA, Me.BSColorR, Me.BSColorG, Me.BSColorB), Drawing2D.LinearGradientMode.Horizontal)
             e.Graphics.FillRectangle(brush2, rect2)
+            brush2.Dispose()
         End If
 
         '画图标

@@ -99,6 +99,7 @@ Imports System.ComponentModel
         End Get
         Set(ByVal value As Color)
             _HeightLightBolorColor = value
+            Invalidate()
         End Set
     End Property
 
@@ -159,6 +160,7 @@ Imports System.ComponentModel
             ' opacity of 0.8 draws each pixel at 80% of its own alpha.
             ia.SetColorMatrix(New System.Drawing.Imaging.ColorMatrix With {.Matrix33 = BSpacity})
             g.DrawImage(BSIcoImageLeft, New Rectangle(ST.X, ST.Y, BSIcoSizeLeft.Width, BSIcoSizeLeft.Height), 0, 0, BSIcoImageLeft.Width, BSIcoImageLeft.Height, System.Drawing.GraphicsUnit.Pixel, ia)
+            ia.Dispose()
         End If
     End Sub
 

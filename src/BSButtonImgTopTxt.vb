@@ -302,15 +302,16 @@ Public Property BSIcoSize() As Size
     End Sub
 
     Private Sub BSNavigationButton_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
+        If _IsJiaoDian Then Return
         jinru.Enabled = True
         likai.Enabled = False
     End Sub
 
     ''' <summary>
-    ''' Runs even when IsJiaoDian is True, so a selected button also fades back when the mouse
-    ''' leaves.
+    ''' A selected button (IsJiaoDian) keeps its highlight when the mouse leaves.
     ''' </summary>
     Private Sub BSNavigationButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
+        If _IsJiaoDian Then Return
         jinru.Enabled = False
         likai.Enabled = True
     End Sub
@@ -330,6 +331,7 @@ Public Property BSIcoSize() As Size
         Dim g As Graphics = Me.CreateGraphics()
         '使用Graphics的MeasureString方法，必须提供文字、字体信息。
         Dim size As SizeF = g.MeasureString(str, myfont)
+        g.Dispose()
         Return size
     End Function
 

@@ -36,6 +36,7 @@ Public Class BSCode
         End Get
         Set(ByVal Value As Color)
             Me._HeightLightBolorColor = Value
+            Me.Invalidate()
         End Set
     End Property
 
@@ -104,10 +105,11 @@ Public Class BSCode
         ' Width-1 and Height-1 keep the one-pixel stroke inside the client area.
         Dim rect As New Rectangle(0, 0, Me.Width - 1, Me.Height - 1)
         Dim Rround As New RoundRectangle(rect, Me._CornerRadius)
+        ' The code clears the background, so it goes first and the border over it.
+        Me.CreateImage(Me.BS_RandomCode, g)
         GDIHelper.DrawPathBorder(g, Rround, Me.BackColor)
         GDIHelper.DrawPathBorder(g, Rround, Me.HeightLightBolorColor)
         GDIHelper.DrawPathOuterBorder(g, Rround, Me.HeightLightBolorColor, 1)
-        Me.CreateImage(Me.BS_RandomCode, g)
     End Sub
     '----------------------------
     '产生验证码表达式 
@@ -147,7 +149,7 @@ Public Class BSCode
     End Function
     Private Sub CreateImage(ByVal checkCode As String, ByVal g As Graphics)
         Dim iwidth As Integer = checkCode.Length * 14
-        Dim image As New Bitmap(iwidth, 21)
+        Dim image As New Bitmap(Math.Max(iwidth, 1), 21)
         Dim font1 As New Font("Arial", 10.0F)
         Dim bhei As Brush = New SolidBrush(Color.Black)
         Dim belip As Brush = New SolidBrush(Color.FromArgb(166, 8, 8))
@@ -163,6 +165,7 @@ Public Class BSCode
                 g.DrawString(charArray(i).ToString(), font1, bhei, 3 + i * 12, CSng(CDbl(Height) / 2 - 8))
             End If
         Next
+        image.Dispose() : font1.Dispose() : bhei.Dispose() : belip.Dispose()
     End Sub
 #End Region
 

@@ -21,6 +21,7 @@ Public Class BSComboBoxList
     ''' mystr must not be Nothing. An empty array gives a 2-pixel list with no buttons.
     ''' </summary>
     Public Sub SetListStr(ByVal mystr() As String, _BSShowSearch As Boolean, _BSPaiXu As Boolean)
+        For Each old As Control In Me.Controls.Cast(Of Control)().ToArray() : old.Dispose() : Next
         Me.Controls.Clear()
         Me.mylist = mystr
         ' Up to 18 rows of 32 pixels are shown, plus 2 for the padding. For example, 5 entries

@@ -404,10 +404,8 @@ Private Sub DrawBorder(ByVal g As Graphics)
             offsetX += BSIcoSizeRight.Width + _Offset
         End If
         Try
-            ' BSTextRightRight only decides whether this piece is drawn. The glyph drawn is always
-            ' "▲", whatever the property holds.
             If (Me.BSTextRightRight <> "") Then
-                Dim txt As String = "▲"
+                Dim txt As String = Me.BSTextRightRight
                 Dim txtSize As SizeF = GetTXTSize(txt, Me.BSTextFontRightRight)
 
                 Dim Rect As New Rectangle(offsetX, (Me.Height - txtSize.Height) / 2, txtSize.Width + 2, txtSize.Height)
@@ -430,7 +428,7 @@ Private Sub DrawBorder(ByVal g As Graphics)
 
         Try
             If (Me.BSTextRightRight <> "") Then
-                Dim txt As String = "▲"
+                Dim txt As String = Me.BSTextRightRight
                 Dim txtSize As SizeF = GetTXTSize(txt, Me.BSTextFontRightRight)
 
                 ' The piece ends at Width - offsetX. For example, Width 150, offsetX 3 and text 12
@@ -521,6 +519,7 @@ End Sub
 Private Function GetTXTSize(ByVal str As String, ByVal myfont As Font) As SizeF
     Dim g As Graphics = Me.CreateGraphics
     Dim AreaSize As SizeF = g.MeasureString(str, myfont)
+    g.Dispose()
     Return AreaSize
 End Function
 

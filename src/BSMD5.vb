@@ -6,18 +6,19 @@ Public Class BSMD5
         Try
             ' FileShare.ReadWrite allows hashing a file another process holds open for
             ' writing; the whole file is read into memory.
-            Dim file As System.IO.FileStream = New System.IO.FileStream(Path, System.IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
-            Dim bytes(file.Length - 1) As Byte
-            file.Read(bytes, 0, file.Length)
-            file.Close()
-            file.Dispose()
-            Dim md5 As System.Security.Cryptography.MD5 = New System.Security.Cryptography.MD5CryptoServiceProvider()
-            Dim md5value() As Byte = md5.ComputeHash(bytes)
-            Dim myStr As String = System.BitConverter.ToString(md5value)
-            ' "AB-CD-..." from BitConverter becomes 32 lowercase hex digits, "abcd...".
-            myStr = myStr.Replace("-", "")
-            myStr = myStr.ToLower
-            Return myStr
+            Using file As System.IO.FileStream = New System.IO.FileStream(Path, System.IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+                Dim bytes(file.Length - 1) As Byte
+                file.Read(bytes, 0, file.Length)
+                file.Close()
+                file.Dispose()
+                Dim md5 As System.Security.Cryptography.MD5 = New System.Security.Cryptography.MD5CryptoServiceProvider()
+                Dim md5value() As Byte = md5.ComputeHash(bytes)
+                Dim myStr As String = System.BitConverter.ToString(md5value)
+                ' "AB-CD-..." from BitConverter becomes 32 lowercase hex digits, "abcd...".
+                myStr = myStr.Replace("-", "")
+                myStr = myStr.ToLower
+                Return myStr
+            End Using
         Catch ex As Exception
             ' Any failure, such as a missing file, returns an empty string.
             Return ""

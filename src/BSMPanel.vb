@@ -141,7 +141,7 @@ Imports DalnoNix.BS.CG.WindowUI
     Private _Highlightframe As Boolean = True
 
     <Browsable(True), Category("参数设置"),
-    Description("是否显示高光外框."), DefaultValue(GetType(Boolean), "false")>
+    Description("是否显示高光外框."), DefaultValue(GetType(Boolean), "True")>
     Public Property Highlightframe As Boolean
         Get
             Return _Highlightframe
@@ -299,7 +299,7 @@ Imports DalnoNix.BS.CG.WindowUI
             pthGrBrush.SurroundColors = colors
             g.FillEllipse(pthGrBrush, CType(_mMousPosit.X - (Me.Width / 2), Single), CType(_mMousPosit.Y - (Me.Height / 2), Single),
                           CType(Me.Width, Single), CType(Me.Height, Single))
-
+            pthGrBrush.Dispose() : path.Dispose()
         End If
 
 

@@ -14,7 +14,7 @@ Partial Public Class BSMessageListButton
     Private _BSTextOffset As Integer = 10
     <Browsable(True)> _
     <Description("文字离上下的边距")> _
-<Category("TXProperties"), DefaultValue(GetType(Integer), "18")> _
+<Category("TXProperties"), DefaultValue(GetType(Integer), "10")> _
     Public Property BSTextOffset() As Integer
         Get
             Return Me._BSTextOffset
@@ -29,7 +29,7 @@ Partial Public Class BSMessageListButton
 #Region "控件文字的偏移量"
     Private _Offset As Point = New Size(-20, 0)
     <Browsable(True)> _
-   <Category("TXProperties"), DefaultValue(GetType([Point]), "0,0")> _
+   <Category("TXProperties"), DefaultValue(GetType([Point]), "-20,0")> _
     <Description("内部的偏移量")> _
     Public Property BSOffset() As Point
         Get
@@ -623,11 +623,12 @@ Partial Public Class BSMessageListButton
 #Region "获得文字大小"
     Private Function GetTXTSize(ByVal str As String, ByVal myfont As Font) As SizeF
 
-        ' A new Graphics is created for every measurement. Paint calls this several times per
-        ' repaint, and the SizeF results are rounded to whole pixels where they build a Rectangle.
+        ' A new Graphics is created, and released, for every measurement. Paint calls this several
+        ' times per repaint, and the SizeF results are rounded to whole pixels where they build a Rectangle.
         Dim g As Graphics = Me.CreateGraphics()
 
         Dim sF As SizeF = g.MeasureString(str, myfont)
+        g.Dispose()
 
         Return sF
 

@@ -318,6 +318,7 @@ Public Class BSNavigationBarPanel
             ' colour.
             Dim lgb As New LinearGradientBrush(rc, Color.FromArgb(BSColorA, BSColorR, BSColorG, BSColorB), Color.FromArgb(BSColorA, BSColorR, BSColorG, BSColorB), LinearGradientMode.Horizontal)
             e.Graphics.FillRectangle(lgb, rc)
+            lgb.Dispose()
 
             If BSFrameTop = True Then
                 Dim ptStart As New Point(0, 0)

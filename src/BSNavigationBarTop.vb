@@ -503,6 +503,7 @@ Public Partial Class BSNavigationBarTop
         mystrstring.LineAlignment = System.Drawing.StringAlignment.Center
         Dim mymybrush As New System.Drawing.SolidBrush(BSTextColor)
         e.Graphics.DrawString(BSText, BSTextFont, mymybrush, textrect, mystrstring)
+        myBrush_detail.Dispose() : mymybrush.Dispose() : mystrstring.Dispose()
 
 
         If BSZhangKai Then
@@ -551,6 +552,7 @@ Public Partial Class BSNavigationBarTop
                 Dim p2 As Point = New Point(0, (Me.Height - h) / 2 + h)
                 Dim p As Pen = New Pen(BSSegmentingLineColor, 1)
                 e.Graphics.DrawLine(p, p1, p2)
+                p.Dispose()
             End If
 
         End If
@@ -564,6 +566,7 @@ Public Partial Class BSNavigationBarTop
                 Dim p2 As Point = New Point(Me.Width - 1, (Me.Height - h) / 2 + h)
                 Dim p As Pen = New Pen(BSSegmentingLineColor, 1)
                 e.Graphics.DrawLine(p, p1, p2)
+                p.Dispose()
 
             End If
 
@@ -575,6 +578,7 @@ Public Partial Class BSNavigationBarTop
             Dim p2 As Point = New Point(Me.Width - 1, 0)
             Dim p As Pen = New Pen(BSSegmentingLineColor, 1)
             e.Graphics.DrawLine(p, p1, p2)
+            p.Dispose()
         End If
 
         If BSFrameButton Then
@@ -583,6 +587,7 @@ Public Partial Class BSNavigationBarTop
             Dim p2 As Point = New Point(Me.Width - 1, Me.Height - 1)
             Dim p As Pen = New Pen(BSSegmentingLineColor, 1)
             e.Graphics.DrawLine(p, p1, p2)
+            p.Dispose()
         End If
 
         If BSFrameLeft Then
@@ -590,6 +595,7 @@ Public Partial Class BSNavigationBarTop
             Dim p2 As Point = New Point(0, Me.Height - 1)
             Dim p As Pen = New Pen(BSSegmentingLineColor, 1)
             e.Graphics.DrawLine(p, p1, p2)
+            p.Dispose()
         End If
 
         If BSFrameRight Then
@@ -598,6 +604,7 @@ Public Partial Class BSNavigationBarTop
             Dim p As Pen = New Pen(BSSegmentingLineColor, 1)
 
             e.Graphics.DrawLine(p, p1, p2)
+            p.Dispose()
         End If
     End Sub
 

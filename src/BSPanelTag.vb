@@ -208,8 +208,8 @@ Partial Public Class BSPanelTag : Inherits BSPanel
       Return _HeightLightBolorColor
     End Get
     Set(ByVal vNewValue As Color)
-      ' There is no Invalidate here, so a new highlight colour appears only on the next repaint.
       _HeightLightBolorColor = vNewValue
+      Invalidate()
     End Set
   End Property
 
@@ -270,6 +270,7 @@ Partial Public Class BSPanelTag : Inherits BSPanel
     Dim p As New Pen(BSTopLineColor, 1)
     ' The divider always spans the full width at y = TopLineHeight, drawn over the icon and text.
     g.DrawLine(p, New Point(0, TopLineHeight), New Point(Me.Width, TopLineHeight))
+    stf.Dispose() : brs.Dispose() : p.Dispose()
 
   End Sub
 

@@ -108,6 +108,7 @@ Public Class BSTemplateQuestionsList
     End Sub
 
     Public Sub bsClearItem()
+        For Each old As Control In FlowLayoutPanel1.Controls.Cast(Of Control)().ToArray() : old.Dispose() : Next
         FlowLayoutPanel1.Controls.Clear()
         ' The event is raised before the property is cleared, so handlers reading
         ' BSIsFousBSTemplateQuestions still see the old item.

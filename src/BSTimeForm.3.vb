@@ -37,6 +37,7 @@ Partial Public Class BSTimeForm
             Dim colors1() As Color = {Color.FromArgb(0, BSHighlightSmoothColor.R, BSHighlightSmoothColor.G, BSHighlightSmoothColor.B)}
             myPathGradientBrush1.SurroundColors = colors1 '绘制高光    
             g.FillEllipse(myPathGradientBrush1, CSng(MousPosit.X - Width / 2), CSng(MousPosit.Y - Height / 2), Width, Height)
+            myPathGradientBrush1.Dispose() : myGraphicsPath1.Dispose()
         End If
         ' The inner rectangle is offset by LineLand \ 2 and shrunk by LineLand - 1. With LineLand
         ' 1 it matches the outer one. With LineLand 4 on a width of 100, the outer is 94 wide at x
@@ -363,7 +364,7 @@ Partial Public Class BSTimeForm
     End Property
 
     <System.ComponentModel.Description("是否显示高光外框."),
-    System.ComponentModel.DefaultValue(GetType(Boolean), "false"),
+    System.ComponentModel.DefaultValue(GetType(Boolean), "True"),
     System.ComponentModel.Category("参数设置"), System.ComponentModel.Browsable(True)>
     Public Property Highlightframe() As Boolean
         Get

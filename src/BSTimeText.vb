@@ -134,7 +134,7 @@ Imports DalnoNix.BS.CG.WindowUI
     Dim _Highlightframe As Boolean = True
     <Category("参数设置"),
      Browsable(True),
-     DefaultValue(GetType(Boolean), "false"), Description("是否显示高光外框.")>
+     DefaultValue(GetType(Boolean), "True"), Description("是否显示高光外框.")>
     Public Property Highlightframe() As Boolean
         Get
             Return _Highlightframe

@@ -111,7 +111,7 @@ Partial Public Class BSTools
         Dim NotNumberReg As New System.Text.RegularExpressions.Regex("[^0-9.-]")
         Dim ErrorDotReg As New System.Text.RegularExpressions.Regex("^[.]{1}$")
         Dim ErrorAllZeroReg As New System.Text.RegularExpressions.Regex("^[0.]{1,}$")
-        Dim d1 As String = "((-){1,1})?[1-9]+\d*"
+        Dim d1 As String = "((-){1,1})?([1-9]+\d*|0)"
         Dim d2 As String = "(\.{1,1}\d+)?"
         Dim FloatReg As New System.Text.RegularExpressions.Regex("^" & d1 & "" & d2 & "$")
 
@@ -241,25 +241,25 @@ Partial Public Class BSTools
     End Function
 
     Public Shared Function IsValidEmail(ByVal strIn As String) As Boolean
-        Return Regex.IsMatch(strIn, "\w+([-+.]\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*")
+        Return Regex.IsMatch(strIn, "^\w+([-+.]\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*$")
     End Function
 
     Public Shared Function IsValidTel(ByVal strIn As String) As Boolean
-        Return Regex.IsMatch(strIn, "[-/0-9]{5,15}")
+        Return Regex.IsMatch(strIn, "^[-/0-9]{5,15}$")
     End Function
 
     Public Shared Function IsValidMobileCode(ByVal strIn As String) As Boolean
-        Return Regex.IsMatch(strIn, "(\d){11}")
+        Return Regex.IsMatch(strIn, "^(\d){11}$")
 
     End Function
 
 
     Public Shared Function IsValidURL(ByVal strIn As String) As Boolean
-        Return Regex.IsMatch(strIn, "[a-zA-Z]+://[^\s]*")
+        Return Regex.IsMatch(strIn, "^[a-zA-Z]+://[^\s]*$")
     End Function
 
     Public Shared Function IsValidPostCode(ByVal strIn As String) As Boolean
-        Return Regex.IsMatch(strIn, "\d{6}")
+        Return Regex.IsMatch(strIn, "^\d{6}$")
     End Function
 
     Public Enum DateSplitType
@@ -361,6 +361,8 @@ Partial Public Class BSTools
             val = -val
             Str = "负"
         End If
+        ' Rounded to the cent first, so a fraction such as 0.995 carries into the whole units.
+        val = Math.Round(val, 2)
         ival = Convert.ToInt64(val - (val Mod 1))
         sval = Math.Round(val Mod 1, 2)
         Dim Cents As Integer

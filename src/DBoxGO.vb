@@ -25,6 +25,7 @@ Public Class DBoxGO
         Dim sftxt As New SolidBrush(Color.FromArgb(240, 65, 52))
         Dim b_test As New Point(20, 20)
         Dim br1 As New Pen(Color.FromArgb(232, 232, 232), 1)
+        Dim titleFont As New Font(My.Resources.要使用的字体, 10, FontStyle.Bold), textFont As New Font(My.Resources.要使用的字体, 10)
         With e.Graphics
             .CompositingMode = Drawing2D.CompositingMode.SourceOver
             .CompositingQuality = Drawing2D.CompositingQuality.HighQuality
@@ -35,12 +36,13 @@ Public Class DBoxGO
             .DrawImage(My.Resources.DialogBoxJiXu, New Rectangle(b_test.X, b_test.Y, 25, 25))
             ' Title starts at (20+30, 20+7) = (50, 27), beside the 25-pixel icon.
             b_test.Offset(30, 7)
-            .DrawString(bsname, New Font(My.Resources.要使用的字体, 10, FontStyle.Bold), sf, b_test)
+            .DrawString(bsname, titleFont, sf, b_test)
             ' Message sits at (50, 77), above the buttons at y 131.
             b_test.Offset(0, 50)
             ' Drawn from a point, the text breaks only at its own newlines.
-            .DrawString(bstxt, New Font(My.Resources.要使用的字体, 10), sftxt, b_test)
+            .DrawString(bstxt, textFont, sftxt, b_test)
         End With
+        sf.Dispose() : sftxt.Dispose() : br1.Dispose() : titleFont.Dispose() : textFont.Dispose()
     End Sub
     Private Sub BsButton2_Click(sender As Object, e As EventArgs) Handles BsButton2.Click
         Me.DialogResult = Windows.Forms.DialogResult.No

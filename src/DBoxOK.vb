@@ -24,6 +24,7 @@ Public Class DBoxOK
         Dim scbrush As Brush = New SolidBrush(Color.FromArgb(100, 100, 100))
         Dim point As Point = New Point(20, 20)
         Dim bsPen As New Pen(Color.FromArgb(232, 232, 232), 1.0F)
+        Dim titleFont As New Drawing.Font("微软雅黑", 10, FontStyle.Bold), textFont As New Drawing.Font("微软雅黑", 10)
         With e.Graphics
             .CompositingMode = Drawing2D.CompositingMode.SourceOver
             .CompositingQuality = Drawing2D.CompositingQuality.HighQuality '重采样品质为高
@@ -35,14 +36,15 @@ Public Class DBoxOK
             ' The title starts to the right of the 25-pixel icon, so the point moves from (20,20)
             ' to (50,27).
             point.Offset(30, 7)
-            .DrawString(bsname, New Drawing.Font("微软雅黑", 10, FontStyle.Bold), fsbrush, point)
+            .DrawString(bsname, titleFont, fsbrush, point)
             ' The message sits 50 pixels lower, at (50,77). It is drawn at a point, so the text
             ' does not wrap.
             point.Offset(0, 50)
-            .DrawString(bstxt, New Drawing.Font("微软雅黑", 10), scbrush, point)
+            .DrawString(bstxt, textFont, scbrush, point)
 
 
         End With
+        fsbrush.Dispose() : scbrush.Dispose() : bsPen.Dispose() : titleFont.Dispose() : textFont.Dispose()
     End Sub
     Private Sub 成功通知信息_Load(sender As Object, e As EventArgs) Handles Me.Load
 

@@ -25,6 +25,7 @@ Public Class DBoxNEW
             .DrawLine(bsPen, New Point(0, 56), New Point(Me.Width, 56))
             .DrawLine(bsPen, New Point(0, Me.Height - 60), New Point(Me.Width, Me.Height - 60))
         End With
+        fsbrush.Dispose() : bsPen.Dispose()
     End Sub
     Private Sub BsImgAButton1_Click(sender As Object, e As EventArgs) Handles BsImgAButton1.Click
         ' Closing with this button makes ShowDialog return No rather than Cancel.

@@ -12,6 +12,7 @@ Imports System.ComponentModel
 
     Public Sub New(ByVal container As IContainer)
         container.Add(Me)
+        InputType = EditType.BSString
         Refresh()
     End Sub
 
@@ -135,6 +136,9 @@ Imports System.ComponentModel
                 ' Returning True swallows the paste, leaving the text unchanged.
                 Return True
             End If
+            ' The half-width text that passed the check is pasted in place of the clipboard's own.
+            Me.SelectedText = ToDBC(CType(iData.GetData(DataFormats.Text), String) & "")
+            Return True
         End If
 
         Return MyBase.ProcessCmdKey(msg, keyData)

@@ -134,7 +134,7 @@ Public Class BSCSyntax
             ipos = InStr(s, "=")
             Dim sname As String
             Dim sval As String
-            sname = Trim(Left(s, ipos - 1))
+            sname = Trim(Left(s, Math.Max(ipos - 1, 0)))
             sval = Trim(Right(s, Len(s) - ipos))
 
             Select Case UCase(sname)
@@ -232,9 +232,9 @@ Public Class BSCSyntax
         Dim sName As String
         Dim sVal As String
 
-        ' The caller passes the position of "=". Every line must contain one, since a position of
-        ' 0 makes Left get length -1, which throws.
-        sName = Trim(Left(sValue, i - 1))
+        ' The caller passes the position of "=". A line without one, such as a blank line, has an
+        ' empty name.
+        sName = Trim(Left(sValue, Math.Max(i - 1, 0)))
         sVal = Trim(Right(sValue, Len(sValue) - i))
 
         ' A line with an empty name or value is ignored.

@@ -137,12 +137,13 @@ Public Class BSCFont
     Function getHtmlTail() As String
 
 
-        If Me.strike Then getHtmlTail = getHtmlTail & "</strike>"
-        If Me.underline Then getHtmlTail = getHtmlTail & "</u>"
-        If Me.italic Then getHtmlTail = getHtmlTail & "</i>"
-        If Me.bold Then getHtmlTail = getHtmlTail & "</b>"
-        If Me.bForecolor Then getHtmlTail = getHtmlTail & "</span>"
+        ' Tags close in the reverse order of getHtmlHead, so they stay nested.
         If Me.bBackcolor Then getHtmlTail = getHtmlTail & "</span>"
+        If Me.bForecolor Then getHtmlTail = getHtmlTail & "</span>"
+        If Me.bold Then getHtmlTail = getHtmlTail & "</b>"
+        If Me.italic Then getHtmlTail = getHtmlTail & "</i>"
+        If Me.underline Then getHtmlTail = getHtmlTail & "</u>"
+        If Me.strike Then getHtmlTail = getHtmlTail & "</strike>"
 
     End Function
 

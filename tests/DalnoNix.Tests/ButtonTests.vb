@@ -64,6 +64,16 @@ Public Class ButtonTests
                    i2.IsJiaoDian = True
                    t2.IsJiaoDian = True
                    Assert.Equal({False, True, False, True}, {i1.IsJiaoDian, i2.IsJiaoDian, t1.IsJiaoDian, t2.IsJiaoDian})
+                   ' The active one keeps its highlight through a hover.
+                   Pump(400)
+                   For Each active As Control In {i2, t2}
+                       Dim lit As Color = PixelAt(active, 2, 2)
+                       Raise(active, "OnMouseEnter", EventArgs.Empty)
+                       Pump(400)
+                       Raise(active, "OnMouseLeave", EventArgs.Empty)
+                       Pump(400)
+                       Assert.Equal(lit, PixelAt(active, 2, 2))
+                   Next
                End Sub, host)
     End Sub
 
@@ -108,6 +118,10 @@ Public Class ButtonTests
                        codes.Add(code.BS_RandomCode)
                    Next
                    Assert.True(codes.Count > 1)
+                   ' The border stays over the code's background; an empty code still paints.
+                   Assert.NotEqual(PixelAt(code, 30, 2).ToArgb(), PixelAt(code, 0, 15).ToArgb())
+                   code.CodeCount = 0
+                   PixelAt(code, 0, 0)
                End Sub, check, code)
     End Sub
 End Class

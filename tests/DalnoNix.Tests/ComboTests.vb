@@ -45,6 +45,10 @@ Public Class ComboTests
                    combo.Clear()
                    ClickAt(combo)
                    Assert.Same(pop, Field(Of PoperContainer)(combo, "m_PoperContainer"))
+                   combo.AddItme("d")
+                   combo.Enabled = False
+                   ClickAt(combo)
+                   Assert.Same(pop, Field(Of PoperContainer)(combo, "m_PoperContainer"))
                End Sub, combo)
     End Sub
 

@@ -65,6 +65,24 @@ Public Class GridTests
     End Sub
 
     <Fact>
+    Public Sub DeletingARowOfASortedPageRemovesThatRowFromTheTable()
+        BSini.WriteINI("System", "PageTest", "10")
+        Dim grid As New BS2020DataGridView With {.Dock = DockStyle.Fill, .BSShowCheck = True, .BSTableStyle = BS2020DataGridView.TableStyle.Ddefault}
+        OnForm(Sub(f)
+                   grid.AddSetData(Table(20, "ID", "Name"))
+                   Dim dgv = Find(Of DataGridView)(grid, "DataGridView1")
+                   dgv.Sort(dgv.Columns("Name"), ComponentModel.ListSortDirection.Descending)
+                   Assert.Equal("9", dgv.Rows(0).Cells("ID").Value.ToString())
+                   AddHandler grid.BSDeleteID, Sub(id, i) grid.BSDeleteIDOK(id, i)
+                   dgv.Rows(0).Cells("CheckU").Value = True
+                   AnsweringOK(Sub() Find(Of Button)(grid, "BsButton9").PerformClick())
+                   Find(Of Button)(grid, "BsButton2").PerformClick()
+                   Find(Of Button)(grid, "BsButton1").PerformClick()
+                   Assert.Equal({"1", "2", "3", "4", "5", "6", "7", "8", "10", "11"}, Enumerable.Range(0, 10).Select(Function(i) dgv.Rows(i).Cells("ID").Value.ToString()))
+               End Sub, grid)
+    End Sub
+
+    <Fact>
     Public Sub GridBPagesUnderItsSectionAndHandsBackTickedRows()
         BSini.WriteINI("GridB", "PAGENUMBER", "20")
         Dim grid As New BS2020DataGridViewB With {.Dock = DockStyle.Fill, .BSTABLE = "GridB", .BSTableStyle = BS2020DataGridViewB.TableStyle.Ddefault}
@@ -100,6 +118,10 @@ Public Class GridTests
                    Find(Of Button)(grid, "BsButton8").PerformClick()
                    Assert.Equal({True, False, True, True, True}, ticks())
                    Find(Of Button)(grid, "BsButton7").PerformClick()
+                   Assert.Equal({True, True, True, True, True}, ticks())
+                   ' A click on a column header (row -1, as Windows Forms hands it on) ticks no row.
+                   dgv.CurrentCell = dgv.Rows(1).Cells(1)
+                   GetType(BS2020DataGridViewA).GetMethod("DataGridView1_CellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {dgv, New DataGridViewCellEventArgs(1, -1)})
                    Assert.Equal({True, True, True, True, True}, ticks())
                    Find(Of Button)(grid, "BsButton8").PerformClick()
                    dgv.Rows(1).Cells("CheckBoxField").Value = True

@@ -20,4 +20,20 @@ Public Class SyntaxTests
                    Assert.Equal(Color.Black.ToArgb(), colorOf("x").ToArgb())
                End Sub, box)
     End Sub
+
+    <Fact>
+    Public Sub SettingsMayHoldBlankLinesAndHtmlTagsCloseInReverse()
+        Dim old As String = SysInfo.CommentDetail
+        SysInfo.CommentDetail = old & vbCrLf
+        Try
+            Dim box As New RichTextBox With {.Text = "x ' note"}
+            Call New BSCSyntax().HighLightRichEdit(box)
+            Assert.Equal("x ' note", box.Text)
+        Finally
+            SysInfo.CommentDetail = old
+        End Try
+
+        Dim font As New BSCFont With {.bForecolor = True, .ForeColor = Color.Red, .bold = True, .italic = True}
+        Assert.Equal("<i><b><span style=""color:#FF0000"">x</span></b></i>", font.getHtmlHead(New BSCColor) & "x" & font.getHtmlTail())
+    End Sub
 End Class

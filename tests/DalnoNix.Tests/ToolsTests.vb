@@ -44,7 +44,7 @@ Public Class ToolsTests
 
     <Fact>
     Public Sub ValidatorsAcceptAndRefuse()
-        Assert.Equal({True, True, True, True, False, False, False}, {"12.5", "-35", "5", "-7", "0.0", "abc", "."}.Select(AddressOf BSTools.IsNumber))
+        Assert.Equal({True, True, True, True, True, False, False, False}, {"12.5", "-35", "5", "-7", "0.5", "0.0", "abc", "."}.Select(AddressOf BSTools.IsNumber))
         Assert.Equal({True, False}, {"-12", "1.2"}.Select(AddressOf BSTools.IsInteger))
         Assert.Equal({True, False}, {"012", "12"}.Select(AddressOf BSTools.IsZeroInteger))
         Assert.True(BSTools.IsMoney("12.34", False))
@@ -53,11 +53,12 @@ Public Class ToolsTests
         Assert.True(BSTools.IsMoney("-1.5", True))
         Assert.True(BSTools.IsMoney("-1234567890123456.5", True))
         Assert.False(BSTools.IsMoney("１2", False))
-        Assert.Equal({True, False}, {"a@b.com", "ab"}.Select(AddressOf BSTools.IsValidEmail))
-        Assert.True(BSTools.IsValidMobileCode("13800138000"))
-        Assert.True(BSTools.IsValidURL("http://x.y"))
-        Assert.False(BSTools.IsValidPostCode("1000"))
-        Assert.True(BSTools.IsValidTel("010-1234"))
+        ' Each validator takes the whole text, not a match somewhere inside it.
+        Assert.Equal({True, False, False}, {"a@b.com", "ab", "a@b.com x"}.Select(AddressOf BSTools.IsValidEmail))
+        Assert.Equal({True, False}, {"13800138000", "138001380001"}.Select(AddressOf BSTools.IsValidMobileCode))
+        Assert.Equal({True, False}, {"http://x.y", "see http://x.y"}.Select(AddressOf BSTools.IsValidURL))
+        Assert.Equal({True, False, False}, {"100000", "1000", "1000000"}.Select(AddressOf BSTools.IsValidPostCode))
+        Assert.Equal({True, False}, {"010-1234", "abc12345"}.Select(AddressOf BSTools.IsValidTel))
         Assert.False(BSTools.IsIntegerChar("12a"))
     End Sub
 
@@ -66,6 +67,7 @@ Public Class ToolsTests
         Assert.Equal("壹仟贰佰叁拾肆圆伍角陆分", BSTools.NumToRMBStr(1234.56))
         Assert.Equal("壹仟零伍圆整", BSTools.NumToRMBStr(1005))
         Assert.Equal("负壹佰圆整", BSTools.NumToRMBStr(-100))
+        Assert.Equal("贰圆整", BSTools.NumToRMBStr(1.999))
         Assert.Equal("给的钱太多了！", BSTools.NumToRMBStr(200000000000.0))
         Assert.Equal("1,234,567.89", BSTools.StrToQianFenWei(1234567.891D))
     End Sub
@@ -103,16 +105,21 @@ Public Class ToolsTests
                    Assert.True(Accepts(box, "５"c))
 
                    box.Text = "12"
-                   ' True: the paste is swallowed; False: it goes on to the text box.
-                   Dim swallowed = Function(text As String)
-                                       Clipboard.SetText(text)
-                                       box.SelectionStart = box.Text.Length
-                                       Dim m As Reflection.MethodInfo = GetType(TextEdit).GetMethod("ProcessCmdKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                                       Return CBool(m.Invoke(box, {New Message(), Keys.Control Or Keys.V}))
-                                   End Function
-                   Assert.True(swallowed("3a"))
-                   Assert.True(swallowed("123456789"))
-                   Assert.False(swallowed("34"))
+                   ' The text after pasting at its end.
+                   Dim pasted = Function(text As String)
+                                    Clipboard.SetText(text)
+                                    box.SelectionStart = box.Text.Length
+                                    Dim m As Reflection.MethodInfo = GetType(TextEdit).GetMethod("ProcessCmdKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                                    m.Invoke(box, {New Message(), Keys.Control Or Keys.V})
+                                    Return box.Text
+                                End Function
+                   Assert.Equal("12", pasted("3a"))
+                   Assert.Equal("12", pasted("123456789"))
+                   ' What passed the check is what goes in, so leaving the box keeps it. (Mono's clipboard
+                   ' gives non-ASCII text back as "?", so full-width digits can't be pasted here.)
+                   Assert.Equal("1234", pasted("34"))
+                   Raise(box, "OnLeave", EventArgs.Empty)
+                   Assert.Equal("1234", box.Text)
 
                    box.InputType = TextEdit.EditType.BSCurrency
                    box.Text = "3.14159"

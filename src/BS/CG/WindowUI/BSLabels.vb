@@ -541,6 +541,7 @@ Public Class BSLabels 'Inherit from the Button class
         ' 30 pixels of slack.
         Dim path As Graphics = Me.CreateGraphics()
         Dim size As SizeF = path.MeasureString(str, myfont)
+        path.Dispose()
         Return size
     End Function
     Protected Overrides Sub OnKeyUp(ByVal e As KeyEventArgs)

@@ -50,7 +50,7 @@ Namespace BS.CG.WindowUI
 
 #Region "Properties"
         Private _CornerRadius As Integer = 1
-        <DefaultValue(8), Category("DALNONIX"), Description("圆角值")> _
+        <DefaultValue(1), Category("DALNONIX"), Description("圆角值")> _
         Public Property CornerRadius() As Integer
             Get
                 Return _CornerRadius
@@ -86,7 +86,7 @@ Namespace BS.CG.WindowUI
                 Invalidate()
             End Set
         End Property
-        <DefaultValue(1), Category("DALNONIX"), Description("边框宽度，若为0则无边框")> _
+        <DefaultValue(0), Category("DALNONIX"), Description("边框宽度，若为0则无边框")> _
         Public Property BorderWidth() As Integer
             Get
                 Return _BorderWidth
@@ -303,6 +303,7 @@ Namespace BS.CG.WindowUI
             If Me.BSTopLinewidth > 0 Then
                 Dim p As New Pen(Me.BSTopLineColor, CSng(Me.BSTopLinewidth))
                 g.DrawLine(p, New Point(0, Me.BSTopLineHeight), New Point(Me.Width, Me.BSTopLineHeight))
+                p.Dispose()
             End If
             ' Draw frame
             If Me._BorderWidth > 0 Then
@@ -336,6 +337,7 @@ Namespace BS.CG.WindowUI
             Dim brush As New SolidBrush(Me.BSTextColor)
 
             g.DrawString(Me.BSText, Me.BSTextFont, brush, _rectTitle, format)
+            brush.Dispose() : format.Dispose()
             ' The edge lines are drawn last, so they sit on top of the background, border and
             ' text. They use Width-1 and Height-1 so they land on the last visible column and row.
             If Me.BSFrameTop = True Then

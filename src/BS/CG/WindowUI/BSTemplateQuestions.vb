@@ -503,6 +503,7 @@ Namespace BS.CG.WindowUI
         Private Function GetTXTSize(ByVal str As String, ByVal myfont As Font) As SizeF
             Dim g As Graphics = Me.CreateGraphics()
             Dim mSizeF As SizeF = g.MeasureString(str, myfont)
+            g.Dispose()
             Return mSizeF
         End Function
 
@@ -677,7 +678,7 @@ Namespace BS.CG.WindowUI
                         imageRect = New Rectangle(CInt((Width - ImageSize.Width) / 2), Height - ImageSize.Height - _Margin,
                             ImageSize.Width, ImageSize.Height)
 
-                        textRect = New Rectangle(_Margin, _Margin, Width - _Margin * 2, Height - imageRect.Y - _Margin)
+                        textRect = New Rectangle(_Margin, _Margin, Width - _Margin * 2, imageRect.Y - _Margin)
 
                     Case TextImageRelation.TextBeforeImage
                         ' Mirror of ImageBeforeText: the text starts at the same left edge, and

@@ -195,7 +195,7 @@ Namespace BS.Framework.WindowUI.Controls
 
         <Browsable(True)>
         <Category("DALNONIX")>
-        <DefaultValue(GetType(ToolStripItemAlignment), "Left")>
+        <DefaultValue(GetType(ToolStripItemAlignment), "Right")>
         <Description("图标的安放位置")>
         Public Property ImageAlignment As ToolStripItemAlignment
             Get
@@ -481,9 +481,9 @@ Namespace BS.Framework.WindowUI.Controls
         End Sub
 
         Private Sub BSComboBox_Click(ByVal sender As System.Object, ByVal e As EventArgs)
-            ' No list opens before any item is added or after Clear. isShowList blocks a second
-            ' popup while one is open.
-            If isShowList = False And BsLists IsNot Nothing Then
+            ' No list opens before any item is added, after Clear or while disabled. isShowList
+            ' blocks a second popup while one is open.
+            If isShowList = False And BsLists IsNot Nothing And Me.Enabled Then
                 isShowList = True
                 ShowList()
             End If
