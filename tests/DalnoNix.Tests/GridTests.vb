@@ -143,10 +143,12 @@ Public Class GridTests
         BSini.WriteINI("System", "PageTest", "10")
         Dim a As New BS2020DataGridViewA With {.Size = New Size(600, 200), .BSTuoDongRow = True, .BSTableStyle = BS2020DataGridViewA.TableStyle.Ddefault}
         Dim paged As New BS2020DataGridView With {.Location = New Point(0, 220), .Size = New Size(600, 240), .BSTuoDongRow = True, .BSTableStyle = BS2020DataGridView.TableStyle.Ddefault}
+        Dim b As New BS2020DataGridViewB With {.Location = New Point(620, 0), .Size = New Size(600, 240), .BSTuoDongRow = True, .BSTABLE = "GridB", .BSTableStyle = BS2020DataGridViewB.TableStyle.Ddefault}
         OnForm(Sub(f)
                    a.AddSetData(Table(5, "idDLb", "Name"))
                    paged.AddSetData(Table(5, "ID", "Name"))
-                   For Each g In {New With {.Grid = CType(a, Control), .Id = "idDLb"}, New With {.Grid = CType(paged, Control), .Id = "ID"}}
+                   b.AddSetData(Table(5, "数据ID", "数据题目"))
+                   For Each g In {New With {.Grid = CType(a, Control), .Id = "idDLb"}, New With {.Grid = CType(paged, Control), .Id = "ID"}, New With {.Grid = CType(b, Control), .Id = "数据ID"}}
                        Dim dgv = Find(Of DataGridView)(g.Grid, "DataGridView1")
                        Dim r As Rectangle = dgv.RectangleToScreen(dgv.GetRowDisplayRectangle(3, False))
                        Raise(dgv, "OnDragDrop", New DragEventArgs(New DataObject(dgv.Rows(0)), 0, r.X + 5, r.Y + r.Height \ 2, DragDropEffects.All, DragDropEffects.Move))
@@ -154,7 +156,7 @@ Public Class GridTests
                        Assert.Equal({"2", "3", "4", "1", "5"}, Enumerable.Range(0, 5).Select(Function(i) dgv.Rows(i).Cells(g.Id).Value.ToString()))
                        Assert.True(dgv.Rows(3).Selected)
                    Next
-               End Sub, a, paged)
+               End Sub, a, paged, b)
     End Sub
 
     <Fact>
