@@ -61,24 +61,15 @@ Public Class GridTests
                    Find(Of Button)(grid, "BsButton1").PerformClick()
                    Find(Of Button)(grid, "BsButton2").PerformClick()
                    Assert.Equal({"27", "29"}, {firstId(), dgv.Rows(1).Cells("ID").Value.ToString()})
-               End Sub, grid)
-    End Sub
 
-    <Fact>
-    Public Sub DeletingARowOfASortedPageRemovesThatRowFromTheTable()
-        BSini.WriteINI("System", "PageTest", "10")
-        Dim grid As New BS2020DataGridView With {.Dock = DockStyle.Fill, .BSShowCheck = True, .BSTableStyle = BS2020DataGridView.TableStyle.Ddefault}
-        OnForm(Sub(f)
-                   grid.AddSetData(Table(20, "ID", "Name"))
-                   Dim dgv = Find(Of DataGridView)(grid, "DataGridView1")
+                   ' A sorted page deletes the ticked row's own data.
                    dgv.Sort(dgv.Columns("Name"), ComponentModel.ListSortDirection.Descending)
-                   Assert.Equal("9", dgv.Rows(0).Cells("ID").Value.ToString())
-                   AddHandler grid.BSDeleteID, Sub(id, i) grid.BSDeleteIDOK(id, i)
                    dgv.Rows(0).Cells("CheckU").Value = True
                    AnsweringOK(Sub() Find(Of Button)(grid, "BsButton9").PerformClick())
-                   Find(Of Button)(grid, "BsButton2").PerformClick()
                    Find(Of Button)(grid, "BsButton1").PerformClick()
-                   Assert.Equal({"1", "2", "3", "4", "5", "6", "7", "8", "10", "11"}, Enumerable.Range(0, 10).Select(Function(i) dgv.Rows(i).Cells("ID").Value.ToString()))
+                   Find(Of Button)(grid, "BsButton2").PerformClick()
+                   Assert.Equal({28L, 26L, 50L}, deleted)
+                   Assert.Equal({"27", "49"}, {firstId(), dgv.Rows(dgv.Rows.Count - 1).Cells("ID").Value.ToString()})
                End Sub, grid)
     End Sub
 
