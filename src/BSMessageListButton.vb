@@ -624,7 +624,8 @@ Partial Public Class BSMessageListButton
     Private Function GetTXTSize(ByVal str As String, ByVal myfont As Font) As SizeF
 
         ' A new Graphics is created, and released, for every measurement. Paint calls this several
-        ' times per repaint, and the SizeF results are rounded to whole pixels where they build a Rectangle.
+        ' times per repaint, and the SizeF results are rounded to whole pixels where they build a
+        ' Rectangle.
         Dim g As Graphics = Me.CreateGraphics()
 
         Dim sF As SizeF = g.MeasureString(str, myfont)
