@@ -91,9 +91,9 @@ Partial Public Class BSTools
             End If
             '将YyyyMm装换成YyyyMm-01，然后和日期函数DateTime.Parse
             Dim dStr As String = mydateTime.Insert(4, "-")
-            Dim d As DateTime = (DateTime.Parse(dStr))
+            Dim d As DateTime = DateTime.Parse(dStr)
             '返回月份的最大天数
-            Return (DateTime.DaysInMonth(d.Year, d.Month))
+            Return DateTime.DaysInMonth(d.Year, d.Month)
         Catch exp As FormatException
             Throw exp
         Catch ex As Exception
@@ -113,7 +113,7 @@ Partial Public Class BSTools
         Dim ErrorAllZeroReg As New System.Text.RegularExpressions.Regex("^[0.]{1,}$")
         Dim d1 As String = "((-){1,1})?([1-9]+\d*|0)"
         Dim d2 As String = "(\.{1,1}\d+)?"
-        Dim FloatReg As New System.Text.RegularExpressions.Regex("^" & d1 & "" & d2 & "$")
+        Dim FloatReg As New System.Text.RegularExpressions.Regex("^" & d1 & d2 & "$")
 
         If NotNumberReg.IsMatch(strNumber) Then
             Return False
@@ -280,10 +280,10 @@ Partial Public Class BSTools
         ElseIf stringDatetime.Length = 8 Then
             Select Case splitType
                 Case DateSplitType.English
-                    rtn = DalnoNix.BSTools.ConvertStringtoFormateDate(stringDatetime.Substring(0, 6), DateSplitType.English)
+                    rtn = ConvertStringtoFormateDate(stringDatetime.Substring(0, 6), DateSplitType.English)
                     rtn = rtn & "-" & stringDatetime.Substring(6, 2)
                 Case DateSplitType.Chinese
-                    rtn = DalnoNix.BSTools.ConvertStringtoFormateDate(stringDatetime.Substring(0, 6), DateSplitType.Chinese)
+                    rtn = ConvertStringtoFormateDate(stringDatetime.Substring(0, 6), DateSplitType.Chinese)
                     rtn = rtn & stringDatetime.Substring(6, 2) & "日"
             End Select
         Else
@@ -304,13 +304,9 @@ Partial Public Class BSTools
     End Function
 
     Public Shared Function DateDiff(ByVal StartDate As DateTime, ByVal EndDate As DateTime) As Integer
-        Dim rtn As Integer = 0
         Dim DateStart As New TimeSpan(StartDate.Ticks)
         Dim DateEnd As New TimeSpan(EndDate.Ticks)
-        Dim ts As New TimeSpan
-        ts = DateStart.Subtract(DateEnd).Duration()
-        rtn = ts.Days
-        Return rtn
+        Return DateStart.Subtract(DateEnd).Duration().Days
     End Function
 
     Private Shared HanDigiStr() As String = New String() {"零", "壹", "贰", "叁", "肆", "伍", "陆", "柒", "捌", "玖"}
@@ -330,11 +326,11 @@ Partial Public Class BSTools
                     RMBStr += HanDigiStr(0)
                 End If
                 RMBStr += HanDigiStr(n)
-                RMBStr += HanDiviStr(lens - i - 1)
+                RMBStr += HanDiviStr(p)
                 zeroflag = True
             Else
                 If (p = 8 OrElse (p = 4 AndAlso zeroflag)) Then
-                    RMBStr += HanDiviStr(lens - i - 1)
+                    RMBStr += HanDiviStr(p)
                 End If
             End If
             If (p Mod 8 = 0) Then zeroflag = False
@@ -385,8 +381,7 @@ Partial Public Class BSTools
             End If
         End If
 
-        Dim p As String = Str & PositiveIntegerToHanStr(ival.ToString) & "圆" & DotStr
-        Return p
+        Return Str & PositiveIntegerToHanStr(ival.ToString) & "圆" & DotStr
     End Function
 
     Public Shared Function IsIntegerChar(ByVal strIntegerChar As String) As Boolean
@@ -394,34 +389,32 @@ Partial Public Class BSTools
     End Function
 
 
-    Public Shared Function StrToQianFenWei(ByVal mystr As Decimal) As String
-        Dim rtn As String
-        rtn = String.Format("{0:N}", mystr)
-        Return rtn
+    Public Shared Function StrToQianFenWei(ByVal value As Decimal) As String
+        Return String.Format("{0:N}", value)
     End Function
 
-    Public Shared Function GetTableToTable(ByVal dgv As DataTable) As DataTable
+    Public Shared Function GetTableToTable(ByVal table As DataTable) As DataTable
         Dim dtc As New DataTable
         Dim col As Integer
-        For col = 0 To dgv.Columns.Count - 1
-            Dim colm As New DataColumn(dgv.Columns(col).ColumnName.ToString)
+        For col = 0 To table.Columns.Count - 1
+            Dim colm As New DataColumn(table.Columns(col).ColumnName)
             dtc.Columns.Add(colm)
         Next
-        For countsum = 0 To dgv.Rows.Count - 1
+        For countsum = 0 To table.Rows.Count - 1
             Dim dtr As DataRow = dtc.NewRow      '声明一行
-            For i = 0 To dgv.Columns.Count - 1
-                dtr(i) = Convert.ToString(dgv.Rows(countsum)(i).ToString)
+            For i = 0 To table.Columns.Count - 1
+                dtr(i) = table.Rows(countsum)(i).ToString
             Next
             dtc.Rows.Add(dtr)
         Next
         Return dtc
     End Function
 
-    Public Shared Function GetTableToTable(ByVal dgv As DataTable, ByVal loadindex As Integer, ByVal sumindex As Integer, ByVal sumnumber As Integer) As DataTable
+    Public Shared Function GetTableToTable(ByVal table As DataTable, ByVal loadindex As Integer, ByVal sumindex As Integer, ByVal sumnumber As Integer) As DataTable
         Dim dtc As New DataTable
         Dim col As Integer
-        For col = 0 To dgv.Columns.Count - 1
-            Dim colm As New DataColumn(dgv.Columns(col).ColumnName.ToString)
+        For col = 0 To table.Columns.Count - 1
+            Dim colm As New DataColumn(table.Columns(col).ColumnName)
             dtc.Columns.Add(colm)
         Next
         '设置总数
@@ -432,8 +425,8 @@ Partial Public Class BSTools
         End If
         For countsum = loadindex To sum
             Dim dtr As DataRow = dtc.NewRow      '声明一行
-            For i = 0 To dgv.Columns.Count - 1
-                dtr(i) = Convert.ToString(dgv.Rows(countsum)(i).ToString)
+            For i = 0 To table.Columns.Count - 1
+                dtr(i) = table.Rows(countsum)(i).ToString
             Next
             dtc.Rows.Add(dtr)
         Next
@@ -450,7 +443,7 @@ Partial Public Class BSTools
         Dim dtc As New DataTable
         Dim col As Integer
         For col = 0 To dgv.Columns.Count - 1
-            Dim colm As New DataColumn(dgv.Columns(col).HeaderText.ToString)
+            Dim colm As New DataColumn(dgv.Columns(col).HeaderText)
             dtc.Columns.Add(colm)
         Next
 
@@ -483,8 +476,7 @@ Partial Public Class BSTools
 
     Public Shared Function ByteToImage(ByVal streamByte As Byte()) As Image
         Dim mstream As New System.IO.MemoryStream(streamByte)
-        Dim iPhoto As Image = Image.FromStream(mstream)
-        Return iPhoto
+        Return Image.FromStream(mstream)
     End Function
 
     Public Shared Function ConvertByteArrayToString(ByVal btText() As Byte) As String

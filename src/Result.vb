@@ -3,7 +3,7 @@
 ''' strings.
 ''' </summary>
 Public Structure Result
-	Public [Rate] As Decimal
+	Public Rate As Decimal
 	Public ComputeTimes, UseTime As String
 	Public Difference As Integer
 End Structure

@@ -39,11 +39,11 @@ Imports System.ComponentModel
                     If value = String.Empty Then
                         MyBase.Text = ""
                     Else
-                        MyBase.Text = value & ""
+                        MyBase.Text = value
                     End If
                 Else
                     If (value.Length - index) < 3 Then
-                        MyBase.Text = value.Substring(0, index + (value.Length - index))
+                        MyBase.Text = value
                     Else
                         ' This cuts rather than rounds: "3.14159" becomes "3.14", and "3.1" is
                         ' kept whole.
@@ -66,7 +66,7 @@ Imports System.ComponentModel
     Private Function IsValid(ByVal val As String, ByVal user As Boolean) As Boolean
         Dim bRet As Boolean = True
 
-        If val.Equals("") OrElse val.Equals(String.Empty) Then
+        If val.Equals(String.Empty) Then
             Return bRet
         End If
 
@@ -89,7 +89,7 @@ Imports System.ComponentModel
         Try
             Select Case m_inpType
                 Case EditType.BSCurrency
-                    Dim ret As Decimal = Decimal.Parse(val)
+                    Decimal.Parse(val)
                     Dim index As Integer = val.IndexOf(".")
                     If index = -1 Then
                     Else
@@ -98,19 +98,19 @@ Imports System.ComponentModel
                         bRet = val.Substring(index).Length <= 3
                     End If
                 Case EditType.BSSingle
-                    Dim ret As Single = Single.Parse(val)
+                    Single.Parse(val)
                 Case EditType.BSDouble
-                    Dim ret As Double = Double.Parse(val)
+                    Double.Parse(val)
                 Case EditType.BSDecimal
-                    Dim ret As Decimal = Decimal.Parse(val)
+                    Decimal.Parse(val)
                 Case EditType.BSSmallInteger
-                    Dim ret As Int16 = Int16.Parse(val)
+                    Int16.Parse(val)
                 Case EditType.BSInteger
-                    Dim ret As Int32 = Int32.Parse(val)
+                    Int32.Parse(val)
                 Case EditType.BSLargeInteger
-                    Dim ret As Int64 = Int64.Parse(val)
+                    Int64.Parse(val)
                 Case EditType.BSString
-                    Dim ret As String = ToDBC(val)   '全角数字替换
+                    ToDBC(val)   '全角数字替换
                 Case Else
                     ' An unknown type throws here and is reported as invalid by the Catch.
                     Throw New ApplicationException()
