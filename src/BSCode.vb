@@ -148,8 +148,6 @@ Public Class BSCode
         Return randomCode
     End Function
     Private Sub CreateImage(ByVal checkCode As String, ByVal g As Graphics)
-        Dim iwidth As Integer = checkCode.Length * 14
-        Dim image As New Bitmap(Math.Max(iwidth, 1), 21)
         Dim font1 As New Font("Arial", 10.0F)
         Dim bhei As Brush = New SolidBrush(Color.Black)
         Dim belip As Brush = New SolidBrush(Color.FromArgb(166, 8, 8))
@@ -165,7 +163,7 @@ Public Class BSCode
                 g.DrawString(charArray(i).ToString(), font1, bhei, 3 + i * 12, CSng(CDbl(Height) / 2 - 8))
             End If
         Next
-        image.Dispose() : font1.Dispose() : bhei.Dispose() : belip.Dispose()
+        font1.Dispose() : bhei.Dispose() : belip.Dispose()
     End Sub
 #End Region
 

@@ -6,7 +6,7 @@ Namespace BSCodeSyntax
 
 Public Class BSCSyntax
 
-    '*************Lecture des param√®tres **************'
+    '*************Lecture des paramètres **************'
 
     Private m_initSTX As Boolean
     Private m_oString As BSCStringBuilder
@@ -65,7 +65,7 @@ Public Class BSCSyntax
     ''' </summary>
     Private m_iCommState As Integer
 
-    '**************Recup√©ration de la syntaxe ****************'
+    '**************Recupération de la syntaxe ****************'
 
     Private Sub ReadSTX()
         Dim i As Integer
@@ -316,7 +316,7 @@ Public Class BSCSyntax
 
         ' The array is sized at length/4000 + 1, rounded. For 10,000 characters the first chunk
         ' starts at 1 and ends at the first line break at or after position 4001.
-        ReDim Lines(len1 / 4000 + 1) 'pour √©viter des r√©allocations successives
+        ReDim Lines(len1 / 4000 + 1) 'pour éviter des réallocations successives
         For i = 1 To UBound(Lines)
 
             ' Each chunk runs from k to the first line break found at least 4000 characters
