@@ -23,8 +23,7 @@ Public Class DBoxERR
     Private Sub 错误通知信息_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         Dim sf As New SolidBrush(Color.FromArgb(100, 100, 100))
         Dim sftxt As New SolidBrush(Color.FromArgb(100, 100, 100))
-        Dim b_test As New Point(20, 20)
-        Dim br1 As New Pen(Color.FromArgb(232, 232, 232), 1)
+        Dim point As New Point(20, 20)
         With e.Graphics
             .CompositingMode = Drawing2D.CompositingMode.SourceOver
             .CompositingQuality = Drawing2D.CompositingQuality.HighQuality
@@ -32,14 +31,14 @@ Public Class DBoxERR
             .PixelOffsetMode = Drawing2D.PixelOffsetMode.HighSpeed
             .SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             .TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
-            .DrawImage(My.Resources.DialogBoxErr, New Rectangle(b_test.X, b_test.Y, 25, 25))
+            .DrawImage(My.Resources.DialogBoxErr, New Rectangle(point.X, point.Y, 25, 25))
             ' Title starts at (20+30, 20+7) = (50, 27), right of the 25-pixel icon at (20, 20).
-            b_test.Offset(30, 7)
-            .DrawString(bsname, New Font(My.Resources.要使用的字体, 10, FontStyle.Bold), sf, b_test)
+            point.Offset(30, 7)
+            .DrawString(bsname, New Font(My.Resources.要使用的字体, 10, FontStyle.Bold), sf, point)
             ' Message sits at (50, 77), above the button at y 117.
-            b_test.Offset(0, 50)
+            point.Offset(0, 50)
             ' Drawn from a point, the text breaks only at its own newlines.
-            .DrawString(bstxt, New Font(My.Resources.要使用的字体, 10), sftxt, b_test)
+            .DrawString(bstxt, New Font(My.Resources.要使用的字体, 10), sftxt, point)
         End With
     End Sub
 

@@ -23,8 +23,7 @@ Public Class DBoxGO
     Private Sub 确认继续通知_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         Dim sf As New SolidBrush(Color.FromArgb(100, 100, 100))
         Dim sftxt As New SolidBrush(Color.FromArgb(240, 65, 52))
-        Dim b_test As New Point(20, 20)
-        Dim br1 As New Pen(Color.FromArgb(232, 232, 232), 1)
+        Dim point As New Point(20, 20)
         Dim titleFont As New Font(My.Resources.要使用的字体, 10, FontStyle.Bold), textFont As New Font(My.Resources.要使用的字体, 10)
         With e.Graphics
             .CompositingMode = Drawing2D.CompositingMode.SourceOver
@@ -33,16 +32,16 @@ Public Class DBoxGO
             .PixelOffsetMode = Drawing2D.PixelOffsetMode.HighSpeed
             .SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             .TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
-            .DrawImage(My.Resources.DialogBoxJiXu, New Rectangle(b_test.X, b_test.Y, 25, 25))
+            .DrawImage(My.Resources.DialogBoxJiXu, New Rectangle(point.X, point.Y, 25, 25))
             ' Title starts at (20+30, 20+7) = (50, 27), beside the 25-pixel icon.
-            b_test.Offset(30, 7)
-            .DrawString(bsname, titleFont, sf, b_test)
+            point.Offset(30, 7)
+            .DrawString(bsname, titleFont, sf, point)
             ' Message sits at (50, 77), above the buttons at y 131.
-            b_test.Offset(0, 50)
+            point.Offset(0, 50)
             ' Drawn from a point, the text breaks only at its own newlines.
-            .DrawString(bstxt, textFont, sftxt, b_test)
+            .DrawString(bstxt, textFont, sftxt, point)
         End With
-        sf.Dispose() : sftxt.Dispose() : br1.Dispose() : titleFont.Dispose() : textFont.Dispose()
+        sf.Dispose() : sftxt.Dispose() : titleFont.Dispose() : textFont.Dispose()
     End Sub
     Private Sub BsButton2_Click(sender As Object, e As EventArgs) Handles BsButton2.Click
         Me.DialogResult = Windows.Forms.DialogResult.No

@@ -23,7 +23,6 @@ Public Class DBoxOK
         Dim fsbrush As Brush = New SolidBrush(Color.FromArgb(100, 100, 100))
         Dim scbrush As Brush = New SolidBrush(Color.FromArgb(100, 100, 100))
         Dim point As Point = New Point(20, 20)
-        Dim bsPen As New Pen(Color.FromArgb(232, 232, 232), 1.0F)
         Dim titleFont As New Drawing.Font("微软雅黑", 10, FontStyle.Bold), textFont As New Drawing.Font("微软雅黑", 10)
         With e.Graphics
             .CompositingMode = Drawing2D.CompositingMode.SourceOver
@@ -44,7 +43,7 @@ Public Class DBoxOK
 
 
         End With
-        fsbrush.Dispose() : scbrush.Dispose() : bsPen.Dispose() : titleFont.Dispose() : textFont.Dispose()
+        fsbrush.Dispose() : scbrush.Dispose() : titleFont.Dispose() : textFont.Dispose()
     End Sub
     Private Sub 成功通知信息_Load(sender As Object, e As EventArgs) Handles Me.Load
 
