@@ -257,33 +257,33 @@ Public Class BSButtonExplain
             _BSIsJianBianBK = value
         End Set
     End Property
-    Private Sub BSNavigationButton_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub BSButtonExplain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
     End Sub
 
-    Private Sub BSNavigationButton_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
+    Private Sub BSButtonExplain_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
         ' Only one timer runs at a time. A fade in either direction starts from the current
         ' painted colour, so a short hover only returns as far as it darkened.
         jinru.Enabled = True
         likai.Enabled = False
     End Sub
 
-    Private Sub BSNavigationButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
+    Private Sub BSButtonExplain_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
         jinru.Enabled = False
         likai.Enabled = True
     End Sub
 
-    Private Sub BSNavigationButton_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub BSButtonExplain_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         MouseIsDown = True
         Me.Refresh()
     End Sub
 
-    Private Sub BSNavigationButton_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub BSButtonExplain_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         MouseIsDown = False
         Me.Refresh()
     End Sub
 
-    Private Sub BSNavigationButton_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub BSButtonExplain_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.CompositingQuality = CompositingQuality.HighQuality
@@ -384,46 +384,46 @@ Public Class BSButtonExplain
             ' A Double is converted to Integer here, and CInt rounds half to even. For example,
             ' Height 50 at 50% gives 25, and the line then runs from CInt(12.5) = 12 to CInt(37.5)
             ' = 38. At 0%, nothing is drawn.
-            Dim haishowdong As Integer = Me.Height * (_BSShowSegmentingLineChang / 100)
-            If haishowdong > 0 And haishowdong <= Me.Height Then
-                Dim S3_1 As New Point(0, CInt(((Me.Height - haishowdong) / 2)))
-                Dim S3_2 As New Point(0, CInt(((Me.Height - haishowdong) / 2) + haishowdong))
-                Dim SPen3 As New Pen(_BSSegmentingLineColor, 1)
-                e.Graphics.DrawLine(SPen3, S3_1, S3_2)
+            Dim lineLength As Integer = Me.Height * (_BSShowSegmentingLineChang / 100)
+            If lineLength > 0 And lineLength <= Me.Height Then
+                Dim lineStart As New Point(0, CInt(((Me.Height - lineLength) / 2)))
+                Dim lineEnd As New Point(0, CInt(((Me.Height - lineLength) / 2) + lineLength))
+                Dim linePen As New Pen(_BSSegmentingLineColor, 1)
+                e.Graphics.DrawLine(linePen, lineStart, lineEnd)
             End If
         End If
         If BSShowSegmentingLineRight Then
-            Dim haishowdong As Integer = Me.Height * (_BSShowSegmentingLineChang / 100)
-            If haishowdong > 0 And haishowdong <= Me.Height Then
-                Dim S3_1 As New Point(Me.Width - 1, CInt(((Me.Height - haishowdong) / 2)))
-                Dim S3_2 As New Point(Me.Width - 1, CInt(((Me.Height - haishowdong) / 2) + haishowdong))
-                Dim SPen3 As New Pen(_BSSegmentingLineColor, 1)
-                e.Graphics.DrawLine(SPen3, S3_1, S3_2)
+            Dim lineLength As Integer = Me.Height * (_BSShowSegmentingLineChang / 100)
+            If lineLength > 0 And lineLength <= Me.Height Then
+                Dim lineStart As New Point(Me.Width - 1, CInt(((Me.Height - lineLength) / 2)))
+                Dim lineEnd As New Point(Me.Width - 1, CInt(((Me.Height - lineLength) / 2) + lineLength))
+                Dim linePen As New Pen(_BSSegmentingLineColor, 1)
+                e.Graphics.DrawLine(linePen, lineStart, lineEnd)
             End If
         End If
         If BSFrameTop Then
-            Dim S3_1 As New Point(0, 0)
-            Dim S3_2 As New Point(Me.Width - 1, 0)
-            Dim SPen3 As New Pen(_BSSegmentingLineColor, 1)
-            e.Graphics.DrawLine(SPen3, S3_1, S3_2)
+            Dim lineStart As New Point(0, 0)
+            Dim lineEnd As New Point(Me.Width - 1, 0)
+            Dim linePen As New Pen(_BSSegmentingLineColor, 1)
+            e.Graphics.DrawLine(linePen, lineStart, lineEnd)
         End If
         If BSFrameButton Then
-            Dim S3_1 As New Point(0, Me.Height - 1)
-            Dim S3_2 As New Point(Me.Width - 1, Me.Height - 1)
-            Dim SPen3 As New Pen(_BSSegmentingLineColor, 1)
-            e.Graphics.DrawLine(SPen3, S3_1, S3_2)
+            Dim lineStart As New Point(0, Me.Height - 1)
+            Dim lineEnd As New Point(Me.Width - 1, Me.Height - 1)
+            Dim linePen As New Pen(_BSSegmentingLineColor, 1)
+            e.Graphics.DrawLine(linePen, lineStart, lineEnd)
         End If
         If BSFrameLeft Then
-            Dim S3_1 As New Point(0, 0)
-            Dim S3_2 As New Point(0, Me.Height - 1)
-            Dim SPen3 As New Pen(_BSSegmentingLineColor, 1)
-            e.Graphics.DrawLine(SPen3, S3_1, S3_2)
+            Dim lineStart As New Point(0, 0)
+            Dim lineEnd As New Point(0, Me.Height - 1)
+            Dim linePen As New Pen(_BSSegmentingLineColor, 1)
+            e.Graphics.DrawLine(linePen, lineStart, lineEnd)
         End If
         If BSFrameRight Then
-            Dim S3_1 As New Point(Me.Width - 1, 0)
-            Dim S3_2 As New Point(Me.Width - 1, Me.Height - 1)
-            Dim SPen3 As New Pen(_BSSegmentingLineColor, 1)
-            e.Graphics.DrawLine(SPen3, S3_1, S3_2)
+            Dim lineStart As New Point(Me.Width - 1, 0)
+            Dim lineEnd As New Point(Me.Width - 1, Me.Height - 1)
+            Dim linePen As New Pen(_BSSegmentingLineColor, 1)
+            e.Graphics.DrawLine(linePen, lineStart, lineEnd)
         End If
 
     End Sub

@@ -65,13 +65,12 @@ Imports System.ComponentModel.Design
                 Try
                     ' With no parent, the outer Try absorbs the failure, so only the timers and
                     ' the repaint take effect.
-                    Dim Pan As Control = Me.Parent
-                    For Each rcc As Control In Pan.Controls
+                    For Each rcc As Control In Me.Parent.Controls
                         Try
                             If TypeOf rcc Is BSButtonIcoAndTxt Then
                                 If Not rcc.Equals(Me) Then
-                                    Dim ErrObj As BSButtonIcoAndTxt = rcc
-                                    ErrObj.IsJiaoDian = False
+                                    Dim sibling As BSButtonIcoAndTxt = rcc
+                                    sibling.IsJiaoDian = False
                                 End If
                             End If
                         Catch ex As Exception
@@ -282,11 +281,11 @@ Imports System.ComponentModel.Design
 #Region "鼠标进入、离开、按下、放开 事件处理"
 
 
-    Private Sub BSNavigationButton_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub BSButtonIcoAndTxt_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
     End Sub
 
-    Private Sub BSNavigationButton_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
+    Private Sub BSButtonIcoAndTxt_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
 
         ' Only one timer runs at a time, so the enter and leave fades never fight over the
         ' channels. An active button is already highlighted.
@@ -296,7 +295,7 @@ Imports System.ComponentModel.Design
 
     End Sub
 
-    Private Sub BSNavigationButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
+    Private Sub BSButtonIcoAndTxt_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
         ' An active button (IsJiaoDian) keeps its highlight when the mouse leaves.
         If _IsJiaoDian Then Return
         Me.jinru.Enabled = False
@@ -306,7 +305,7 @@ Imports System.ComponentModel.Design
     ''' <summary>
     ''' MouseIsDown only drives the one-pixel pressed offset in Paint.
     ''' </summary>
-    Private Sub BSNavigationButton_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub BSButtonIcoAndTxt_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
 
         MouseIsDown = True
 
@@ -314,7 +313,7 @@ Imports System.ComponentModel.Design
 
     End Sub
 
-    Private Sub BSNavigationButton_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub BSButtonIcoAndTxt_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
 
         MouseIsDown = False
 
@@ -326,7 +325,7 @@ Imports System.ComponentModel.Design
 
 #Region "重画事件"
 
-    Private Sub BSNavigationButton_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub BSButtonIcoAndTxt_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
 
 
         '设置呈现图形的高品质
@@ -373,11 +372,11 @@ Imports System.ComponentModel.Design
         End If
 
         '画文字
-        Dim bFont As New Rectangle(18 + bImgSize.Width + Me.BSOffset.X, 1, Me.Width, Me.Height)
+        Dim textRect As New Rectangle(18 + bImgSize.Width + Me.BSOffset.X, 1, Me.Width, Me.Height)
         If MouseIsDown Then
-            bFont.Offset(1, 1)
+            textRect.Offset(1, 1)
         Else
-            bFont.Offset(0, 0)
+            textRect.Offset(0, 0)
         End If
 
         Dim StrFormat As New StringFormat
@@ -386,7 +385,7 @@ Imports System.ComponentModel.Design
         StrFormat.LineAlignment = StringAlignment.Center
 
         Dim pBrush As New SolidBrush(Me.BSTextColor)
-        e.Graphics.DrawString(Me.BSText, BSTextFont, pBrush, bFont, StrFormat)
+        e.Graphics.DrawString(Me.BSText, BSTextFont, pBrush, textRect, StrFormat)
 
         '画左侧分割线
         If BSShowSegmentingLineLeft Then
@@ -439,7 +438,7 @@ Imports System.ComponentModel.Design
             Dim l9p As New Pen(BSSegmentingLineColor, 1)
             e.Graphics.DrawLine(l9p, p9, p10)
         End If
-            '画右边XIANGkuang
+            '画右边框
             If Me.BSFrameRight Then
                 Dim p11 As New Point(Me.Width - 1, 0)
                 Dim p12 As New Point(Me.Width - 1, Me.Height - 1)

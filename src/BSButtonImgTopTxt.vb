@@ -69,15 +69,14 @@ Imports System.ComponentModel
                 Try
                     ' With no parent, the outer Catch leaves this button selected and the others
                     ' unchanged.
-                    Dim myaa As Control = Me.Parent
-                    For Each ctl As Control In myaa.Controls
+                    For Each ctl As Control In Me.Parent.Controls
                         Try
                             If TypeOf ctl Is BSButtonImgTopTxt Then
                                 If Not ctl.Equals(Me) Then
-                                    Dim myctl As BSButtonImgTopTxt = ctl
+                                    Dim sibling As BSButtonImgTopTxt = ctl
                                     ' Setting False takes the Else branch, which never walks
                                     ' siblings, so this does not recurse.
-                                    myctl.IsJiaoDian = False
+                                    sibling.IsJiaoDian = False
                                 End If
                             End If
                         Catch ex As Exception
@@ -298,10 +297,10 @@ Public Property BSIcoSize() As Size
     End Property
 
 
-    Private Sub BSNavigationButton_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub BSButtonImgTopTxt_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
     End Sub
 
-    Private Sub BSNavigationButton_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
+    Private Sub BSButtonImgTopTxt_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
         If _IsJiaoDian Then Return
         jinru.Enabled = True
         likai.Enabled = False
@@ -310,18 +309,18 @@ Public Property BSIcoSize() As Size
     ''' <summary>
     ''' A selected button (IsJiaoDian) keeps its highlight when the mouse leaves.
     ''' </summary>
-    Private Sub BSNavigationButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
+    Private Sub BSButtonImgTopTxt_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
         If _IsJiaoDian Then Return
         jinru.Enabled = False
         likai.Enabled = True
     End Sub
 
-    Private Sub BSNavigationButton_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub BSButtonImgTopTxt_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         MouseIsDown = True
         Me.Invalidate()
     End Sub
 
-    Private Sub BSNavigationButton_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub BSButtonImgTopTxt_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         MouseIsDown = False
         Me.Invalidate()
     End Sub
@@ -335,7 +334,7 @@ Public Property BSIcoSize() As Size
         Return size
     End Function
 
-    Private Sub BSNavigationButton_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub BSButtonImgTopTxt_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.CompositingQuality = Drawing2D.CompositingQuality.HighQuality

@@ -29,7 +29,7 @@ Partial Public Class BSMessageListButton
 #Region "控件文字的偏移量"
     Private _Offset As Point = New Size(-20, 0)
     <Browsable(True)> _
-   <Category("TXProperties"), DefaultValue(GetType([Point]), "-20,0")> _
+   <Category("TXProperties"), DefaultValue(GetType(Point), "-20,0")> _
     <Description("内部的偏移量")> _
     Public Property BSOffset() As Point
         Get
@@ -374,13 +374,13 @@ Partial Public Class BSMessageListButton
         InitializeComponent()
 
     End Sub
-    Private Sub BSNavigationButton_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+    Private Sub BSMessageListButton_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
 
     End Sub
 #Region "事件"
 
 #Region "进入事件"
-    Private Sub BSNavigationButton_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles Me.MouseEnter
+    Private Sub BSMessageListButton_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles Me.MouseEnter
         ' Only one fade timer runs at a time. Entering stops the lighten timer, so a quick
         ' re-entry darkens from the current shade rather than jumping.
         jinru.Enabled = True
@@ -389,21 +389,21 @@ Partial Public Class BSMessageListButton
 #End Region
 
 #Region "离开事件"
-    Private Sub BSNavigationButton_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles Me.MouseLeave
+    Private Sub BSMessageListButton_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles Me.MouseLeave
         jinru.Enabled = False
         likai.Enabled = True
     End Sub
 #End Region
 
 #Region "按下按钮事件"
-    Private Sub BSNavigationButton_MouseDown(ByVal sender As Object, ByVal e As Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub BSMessageListButton_MouseDown(ByVal sender As Object, ByVal e As Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         MouseIsDown = True
         Me.Invalidate()
     End Sub
 #End Region
 
 #Region "按钮弹起事件"
-    Private Sub BSNavigationButton_MouseUp(ByVal sender As Object, ByVal e As Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub BSMessageListButton_MouseUp(ByVal sender As Object, ByVal e As Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         MouseIsDown = False
         Me.Invalidate()
     End Sub
@@ -414,7 +414,7 @@ Partial Public Class BSMessageListButton
 #Region "过程"
 
 #Region "画控件"
-    Private Sub BSNavigationButton_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub BSMessageListButton_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
 
         e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
         e.Graphics.InterpolationMode = InterpolationMode.HighQualityBicubic

@@ -263,7 +263,7 @@ Public Class BSNavigationBarPanel
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub BSNavigationButton_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
+    Private Sub BSNavigationBarPanel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
         If BSIsJianBian = True Then
             ' Entering disables the restore timer so that the two timers never run at the same
             ' time.
@@ -277,7 +277,7 @@ Public Class BSNavigationBarPanel
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub BSNavigationButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
+    Private Sub BSNavigationBarPanel_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
         If BSIsJianBian = True Then
             ' Leaving stops the darkening wherever it has got to, and the restore timer climbs
             ' back from there.
@@ -291,7 +291,7 @@ Public Class BSNavigationBarPanel
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub BSNavigationButton_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub BSNavigationBarPanel_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         MouseIsDown = True
         Me.Refresh()
     End Sub
@@ -301,7 +301,7 @@ Public Class BSNavigationBarPanel
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub BSNavigationButton_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub BSNavigationBarPanel_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         MouseIsDown = False
         Me.Refresh()
     End Sub
@@ -311,7 +311,7 @@ Public Class BSNavigationBarPanel
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub BSwinRiLi_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub BSNavigationBarPanel_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Try
             Dim rc As New Rectangle(0, 0, Me.Width, Me.Height)
             ' Both ends of the brush use the current hover colour, so the fill is a single solid
@@ -450,7 +450,7 @@ Public Class BSNavigationBarPanel
     ''' The border lines and icon position depend on Width and Height, so the panel is repainted on
     ''' every size change.
     ''' </summary>
-    Private Sub BSPanel_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub BSNavigationBarPanel_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Me.Refresh()
     End Sub
 End Class

@@ -70,11 +70,11 @@ Public Partial Class BSNavigationBarTop
 #Region "属性设置"
 
     <System.ComponentModel.Category("BS"), System.ComponentModel.Description("展开下拉内容")> _
-    Public Property BSZhangKai() As [Boolean]
+    Public Property BSZhangKai() As Boolean
         Get
             Return _BSZhangKai
         End Get
-        Set(ByVal value As [Boolean])
+        Set(ByVal value As Boolean)
             _BSZhangKai = value
 
 
@@ -97,8 +97,8 @@ Public Partial Class BSNavigationBarTop
                                 If cons.Equals(Me) Then
 
                                 Else
-                                    Dim BsNavigationBarTop As BSNavigationBarTop = cons
-                                    BsNavigationBarTop.BSZhangKai = False
+                                    Dim sibling As BSNavigationBarTop = cons
+                                    sibling.BSZhangKai = False
                                 End If
 
 

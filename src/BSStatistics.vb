@@ -209,33 +209,33 @@ Public Class BSStatistics
         End Set
     End Property
 
-    Private Sub BSNavigationButton_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BSStatistics_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
-    Private Sub BSNavigationButton_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
+    Private Sub BSStatistics_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
         ' Only one of the two timers runs at a time. Leaving partway through the fade reverses it
         ' from the current shade rather than from the ends.
         jinru.Enabled = True
         likai.Enabled = False
     End Sub
 
-    Private Sub BSNavigationButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
+    Private Sub BSStatistics_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
         jinru.Enabled = False
         likai.Enabled = True
     End Sub
 
-    Private Sub BSNavigationButton_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub BSStatistics_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         MouseIsDown = True
         Me.Refresh()
     End Sub
 
-    Private Sub BSNavigationButton_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub BSStatistics_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         MouseIsDown = False
         Me.Refresh()
     End Sub
 
-    Private Sub BSNavigationButton_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub BSStatistics_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
 
         Dim rec1 As New Rectangle(0, 0, Me.Width, Me.Height)
         ' Both ends use the same color, so this fills the tile flat with the current hover shade.
@@ -362,10 +362,10 @@ Public Class BSStatistics
         If BSShowSegmentingLineLeft Then
             ' The line length is this percentage of the height. At 164 with 50, the line is 82
             ' pixels long and runs from y 41 to 123. At 0, no line is drawn.
-            Dim [long] As Integer = Me.Height * (BSShowSegmentingLineChang / 100)
-            If ([long] > 0 And [long] <= Me.Height) Then
-                Dim mypoint1 As Point = New Point(0, (Me.Height - [long]) / 2)
-                Dim mypoint2 As Point = New Point(0, (Me.Height - [long]) / 2 + [long])
+            Dim lineLength As Integer = Me.Height * (BSShowSegmentingLineChang / 100)
+            If (lineLength > 0 And lineLength <= Me.Height) Then
+                Dim mypoint1 As Point = New Point(0, (Me.Height - lineLength) / 2)
+                Dim mypoint2 As Point = New Point(0, (Me.Height - lineLength) / 2 + lineLength)
                 Dim mypen As Pen = New Pen(BSSegmentingLineColor, 1)
                 e.Graphics.DrawLine(mypen, mypoint1, mypoint2)
             End If
@@ -373,12 +373,12 @@ Public Class BSStatistics
 
         '如果设置为显示线条 则按Chang的比例显示线条
         If BSShowSegmentingLineRight Then
-            Dim [long] As Integer = Me.Height * (BSShowSegmentingLineChang / 100)
-            If ([long] > 0 And [long] <= Me.Height) Then
+            Dim lineLength As Integer = Me.Height * (BSShowSegmentingLineChang / 100)
+            If (lineLength > 0 And lineLength <= Me.Height) Then
                 ' Width-1 keeps the one pixel line inside the client area. Drawing at Width itself
                 ' would be clipped.
-                Dim mypoint1 As Point = New Point(Me.Width - 1, (Me.Height - [long]) / 2)
-                Dim mypoint2 As Point = New Point(Me.Width - 1, (Me.Height - [long]) / 2 + [long])
+                Dim mypoint1 As Point = New Point(Me.Width - 1, (Me.Height - lineLength) / 2)
+                Dim mypoint2 As Point = New Point(Me.Width - 1, (Me.Height - lineLength) / 2 + lineLength)
                 Dim mypen As Pen = New Pen(BSSegmentingLineColor, 1)
                 e.Graphics.DrawLine(mypen, mypoint1, mypoint2)
             End If

@@ -19,15 +19,15 @@ Public Class BSLabels 'Inherit from the Button class
     ''' Both ends are the same colour, so the position arrays have no visible effect until the ends
     ''' differ.
     ''' </summary>
-    Private DefaultControlColor As GradientColor = New GradientColor(Color.FromArgb(24, 144, 255), Color.FromArgb(24, 144, 255), New [Single]() {0.0F, 0.15F, 0.05F, 0.2F, 0.6F, 0.8F, 0.85F}, New [Single]() {0.0F, 0.2F, 0.4F, 0.6F, 0.8F, 0.9F, 1.0F})
-    Private HeightLightControlColor As GradientColor = New GradientColor(Color.FromArgb(64, 169, 255), Color.FromArgb(64, 169, 255), New [Single]() {0.0F, 0.7F, 1.5F}, New [Single]() {0.0F, 0.6F, 1.0F})
-    Private FocusedControlColor As GradientColor = New GradientColor(Color.FromArgb(9, 109, 207), Color.FromArgb(9, 109, 207), New [Single]() {0.2F, 0.6F, 0.8F, 0.4F, 0.2F}, New [Single]() {0.0F, 0.3F, 0.6F, 0.8F, 1.0F})
+    Private DefaultControlColor As GradientColor = New GradientColor(Color.FromArgb(24, 144, 255), Color.FromArgb(24, 144, 255), New Single() {0.0F, 0.15F, 0.05F, 0.2F, 0.6F, 0.8F, 0.85F}, New Single() {0.0F, 0.2F, 0.4F, 0.6F, 0.8F, 0.9F, 1.0F})
+    Private HeightLightControlColor As GradientColor = New GradientColor(Color.FromArgb(64, 169, 255), Color.FromArgb(64, 169, 255), New Single() {0.0F, 0.7F, 1.5F}, New Single() {0.0F, 0.6F, 1.0F})
+    Private FocusedControlColor As GradientColor = New GradientColor(Color.FromArgb(9, 109, 207), Color.FromArgb(9, 109, 207), New Single() {0.2F, 0.6F, 0.8F, 0.4F, 0.2F}, New Single() {0.0F, 0.3F, 0.6F, 0.8F, 1.0F})
 
-    Private Line_DefaultControlColor As GradientColor = New GradientColor(Color.FromArgb(24, 144, 255), Color.FromArgb(24, 144, 255), New [Single]() {0.0F, 0.15F, 0.05F, 0.2F, 0.6F, 0.8F, 0.85F}, New [Single]() {0.0F, 0.2F, 0.4F, 0.6F, 0.8F, 0.9F, 1.0F})
-    Private Line_HeightLightControlColor As GradientColor = New GradientColor(Color.FromArgb(64, 169, 255), Color.FromArgb(64, 169, 255), New [Single]() {0.0F, 0.7F, 1.5F}, New [Single]() {0.0F, 0.6F, 1.0F})
-    Private Line_FocusedControlColor As GradientColor = New GradientColor(Color.FromArgb(9, 109, 207), Color.FromArgb(9, 109, 207), New [Single]() {0.2F, 0.6F, 0.8F, 0.4F, 0.2F}, New [Single]() {0.0F, 0.3F, 0.6F, 0.8F, 1.0F})
+    Private Line_DefaultControlColor As GradientColor = New GradientColor(Color.FromArgb(24, 144, 255), Color.FromArgb(24, 144, 255), New Single() {0.0F, 0.15F, 0.05F, 0.2F, 0.6F, 0.8F, 0.85F}, New Single() {0.0F, 0.2F, 0.4F, 0.6F, 0.8F, 0.9F, 1.0F})
+    Private Line_HeightLightControlColor As GradientColor = New GradientColor(Color.FromArgb(64, 169, 255), Color.FromArgb(64, 169, 255), New Single() {0.0F, 0.7F, 1.5F}, New Single() {0.0F, 0.6F, 1.0F})
+    Private Line_FocusedControlColor As GradientColor = New GradientColor(Color.FromArgb(9, 109, 207), Color.FromArgb(9, 109, 207), New Single() {0.2F, 0.6F, 0.8F, 0.4F, 0.2F}, New Single() {0.0F, 0.3F, 0.6F, 0.8F, 1.0F})
 
-    Private UselessColor As Object = Color.FromArgb(159, 159, 159)
+    Private DisabledColor As Color = Color.FromArgb(159, 159, 159)
 
     Private DefaultTxtColor As Color = Color.FromArgb(255, 255, 255)
     Private HeightLightTxtColor As Color = Color.FromArgb(255, 255, 255)
@@ -106,8 +106,7 @@ Public Class BSLabels 'Inherit from the Button class
                     ' With no parent the loop fails, the error is swallowed, and the event below
                     ' is still raised.
                     Try
-                        Dim WinfoForm As Control = Me.Parent
-                        For Each ctl As Control In WinfoForm.Controls
+                        For Each ctl As Control In Me.Parent.Controls
                             Try
                                 If TypeOf ctl Is BSLabels Then
                                     If ctl.Equals(Me) Then
@@ -269,14 +268,14 @@ Public Class BSLabels 'Inherit from the Button class
     <Description("默认按钮外边框颜色")>
     Public Property BSLine_DefaultControlColor() As Color
         Get
-            Return Line_DefaultControlColor.[Second]
+            Return Line_DefaultControlColor.Second
         End Get
 
         Set(ByVal value As Color)
             ' Both gradient ends get the same colour, so the fill is solid. The getter reads the
             ' second end.
             Line_DefaultControlColor.First = value
-            Line_DefaultControlColor.[Second] = value
+            Line_DefaultControlColor.Second = value
             Me.Invalidate()
         End Set
     End Property
@@ -284,12 +283,12 @@ Public Class BSLabels 'Inherit from the Button class
     <Description("进入高亮按钮外边框颜色")>
     Public Property BSLine_HeightLightControlColor() As Color
         Get
-            Return Me.Line_HeightLightControlColor.[Second]
+            Return Me.Line_HeightLightControlColor.Second
         End Get
 
         Set(ByVal value As Color)
             Me.Line_HeightLightControlColor.First = value
-            Me.Line_HeightLightControlColor.[Second] = value
+            Me.Line_HeightLightControlColor.Second = value
             Me.Invalidate()
         End Set
     End Property
@@ -297,12 +296,12 @@ Public Class BSLabels 'Inherit from the Button class
     <Description("按下按钮外边框颜色")>
     Public Property BSLine_FocusedControlColor() As Color
         Get
-            Return Me.Line_FocusedControlColor.[Second]
+            Return Me.Line_FocusedControlColor.Second
         End Get
 
         Set(ByVal value As Color)
             Me.Line_FocusedControlColor.First = value
-            Me.Line_FocusedControlColor.[Second] = value
+            Me.Line_FocusedControlColor.Second = value
             Me.Invalidate()
         End Set
     End Property
@@ -310,12 +309,12 @@ Public Class BSLabels 'Inherit from the Button class
     <Description("按下按钮颜色")>
     Public Property BSFocusedControlColor() As Color
         Get
-            Return Me.FocusedControlColor.[Second]
+            Return Me.FocusedControlColor.Second
         End Get
 
         Set(ByVal value As Color)
             Me.FocusedControlColor.First = value
-            Me.FocusedControlColor.[Second] = value
+            Me.FocusedControlColor.Second = value
             Me.Invalidate()
         End Set
     End Property
@@ -323,12 +322,12 @@ Public Class BSLabels 'Inherit from the Button class
     <Description("进入高亮按钮颜色")>
     Public Property BSHeightLightControlColor() As Color
         Get
-            Return Me.HeightLightControlColor.[Second]
+            Return Me.HeightLightControlColor.Second
         End Get
 
         Set(ByVal value As Color)
             Me.HeightLightControlColor.First = value
-            Me.HeightLightControlColor.[Second] = value
+            Me.HeightLightControlColor.Second = value
             Me.Invalidate()
         End Set
     End Property
@@ -336,12 +335,12 @@ Public Class BSLabels 'Inherit from the Button class
     <Description("默认按钮颜色")>
     Public Property BSDefaultControlColor() As Color
         Get
-            Return Me.DefaultControlColor.[Second]
+            Return Me.DefaultControlColor.Second
         End Get
 
         Set(ByVal value As Color)
             Me.DefaultControlColor.First = value
-            Me.DefaultControlColor.[Second] = value
+            Me.DefaultControlColor.Second = value
             Me.Invalidate()
         End Set
     End Property
@@ -498,7 +497,7 @@ Public Class BSLabels 'Inherit from the Button class
 
     Protected Overrides Sub OnMouseLeave(ByVal e As EventArgs)
         MyBase.OnMouseLeave(e)
-        _ControlState = EnumControlState.[Default]
+        _ControlState = EnumControlState.Default
         Me.Invalidate()
     End Sub
 
@@ -539,9 +538,9 @@ Public Class BSLabels 'Inherit from the Button class
     Private Function GetTXTSize(ByVal str As String, ByVal myfont As Font) As SizeF
         ' MeasureString usually reports a little more than TextRenderer draws, which adds to the
         ' 30 pixels of slack.
-        Dim path As Graphics = Me.CreateGraphics()
-        Dim size As SizeF = path.MeasureString(str, myfont)
-        path.Dispose()
+        Dim g As Graphics = Me.CreateGraphics()
+        Dim size As SizeF = g.MeasureString(str, myfont)
+        g.Dispose()
         Return size
     End Function
     Protected Overrides Sub OnKeyUp(ByVal e As KeyEventArgs)
@@ -549,7 +548,7 @@ Public Class BSLabels 'Inherit from the Button class
 
         ' Releasing Space returns the button to the resting look; the base button raises Click.
         If e.KeyCode = Keys.Space Then
-            _ControlState = EnumControlState.[Default]
+            _ControlState = EnumControlState.Default
             Me.Invalidate()
         End If
     End Sub
@@ -562,7 +561,7 @@ Public Class BSLabels 'Inherit from the Button class
     Protected Overrides Sub OnLostFocus(ByVal e As EventArgs)
         MyBase.OnLostFocus(e)
         ' Losing focus resets the mouse state only; the selected flag and its look remain.
-        _ControlState = EnumControlState.[Default]
+        _ControlState = EnumControlState.Default
         Me.Invalidate()
     End Sub
 
@@ -603,29 +602,26 @@ Public Class BSLabels 'Inherit from the Button class
         If _BSIsJiaoDian = True Then
             GDIHelper.FillRectangle(g, roundRectangle, FocusedControlColor)
             GDIHelper.DrawPathBorder(g, roundRectangle)
-            GDIHelper.DrawPathInnerBorder(g, roundRectangle, Me.Line_FocusedControlColor.[Second])
+            GDIHelper.DrawPathInnerBorder(g, roundRectangle, Me.Line_FocusedControlColor.Second)
         Else
 
             Select Case _ControlState
-                Case EnumControlState.[Default]
+                Case EnumControlState.Default
                     ' With FlatStyle.Flat nothing is drawn in the resting state; hover and pressed
                     ' still paint.
                     If Me.FlatStyle <> FlatStyle.Flat Then
                         GDIHelper.FillRectangle(g, roundRectangle, DefaultControlColor)
                         GDIHelper.DrawPathBorder(g, roundRectangle)
-                        GDIHelper.DrawPathInnerBorder(g, roundRectangle, Me.Line_DefaultControlColor.[Second])
+                        GDIHelper.DrawPathInnerBorder(g, roundRectangle, Me.Line_DefaultControlColor.Second)
                     End If
-                    Exit Select
                 Case EnumControlState.HeightLight
                     GDIHelper.FillRectangle(g, roundRectangle, HeightLightControlColor)
                     GDIHelper.DrawPathBorder(g, roundRectangle)
-                    GDIHelper.DrawPathInnerBorder(g, roundRectangle, Me.Line_HeightLightControlColor.[Second])
-                    Exit Select
+                    GDIHelper.DrawPathInnerBorder(g, roundRectangle, Me.Line_HeightLightControlColor.Second)
                 Case EnumControlState.Focused
                     GDIHelper.FillRectangle(g, roundRectangle, FocusedControlColor)
                     GDIHelper.DrawPathBorder(g, roundRectangle)
-                    GDIHelper.DrawPathInnerBorder(g, roundRectangle, Me.Line_FocusedControlColor.[Second])
-                    Exit Select
+                    GDIHelper.DrawPathInnerBorder(g, roundRectangle, Me.Line_FocusedControlColor.Second)
             End Select
 
         End If
@@ -646,25 +642,22 @@ Public Class BSLabels 'Inherit from the Button class
 
 
         ' Text
-        Dim foreColor As Color = CType(If(Me.Enabled, Me.ForeColor, UselessColor), Color)
+        Dim foreColor As Color = If(Me.Enabled, Me.ForeColor, DisabledColor)
 
         ' Text colour follows the same priority as the background: selected first, then the mouse
-        ' state. A disabled button always uses the grey in UselessColor.
+        ' state. A disabled button always uses the grey in DisabledColor.
         If _BSIsJiaoDian = True Then
-            foreColor = CType(If(Me.Enabled, FocusedTxtColor, UselessColor), Color)
+            foreColor = If(Me.Enabled, FocusedTxtColor, DisabledColor)
         Else
 
 
             Select Case _ControlState
-                Case EnumControlState.[Default]
-                    foreColor = CType(If(Me.Enabled, DefaultTxtColor, UselessColor), Color)
-                    Exit Select
+                Case EnumControlState.Default
+                    foreColor = If(Me.Enabled, DefaultTxtColor, DisabledColor)
                 Case EnumControlState.HeightLight
-                    foreColor = CType(If(Me.Enabled, HeightLightTxtColor, UselessColor), Color)
-                    Exit Select
+                    foreColor = If(Me.Enabled, HeightLightTxtColor, DisabledColor)
                 Case EnumControlState.Focused
-                    foreColor = CType(If(Me.Enabled, FocusedTxtColor, UselessColor), Color)
-                    Exit Select
+                    foreColor = If(Me.Enabled, FocusedTxtColor, DisabledColor)
             End Select
 
         End If
@@ -693,23 +686,18 @@ Public Class BSLabels 'Inherit from the Button class
                 Case TextImageRelation.Overlay
                     imageRect = New Rectangle(_Margin, CInt((Me.Height - _ImageSize.Height) / 2), _ImageSize.Width, _ImageSize.Height)
                     textRect = New Rectangle(_Margin, _Margin, Me.Width - (_Margin * 2), Me.Height)
-                    Exit Select
                 Case TextImageRelation.ImageAboveText
                     imageRect = New Rectangle(CInt((Me.Width - _ImageSize.Width) / 2), _Margin, _ImageSize.Width, _ImageSize.Height)
                     textRect = New Rectangle(_Margin, imageRect.Bottom, Me.Width - (_Margin * 2), Me.Height - imageRect.Bottom - _Margin)
-                    Exit Select
                 Case TextImageRelation.ImageBeforeText
                     imageRect = New Rectangle(CInt((Me.Width - imageTextWidth) / 2), CInt((Me.Height - _ImageSize.Height) / 2), _ImageSize.Width, _ImageSize.Height)
                     textRect = New Rectangle(imageRect.Right + _Margin, _Margin, textWidth, Me.Height - (_Margin * 2))
-                    Exit Select
                 Case TextImageRelation.TextAboveImage
                     imageRect = New Rectangle(CInt((Me.Width - _ImageSize.Width) / 2), Me.Height - _ImageSize.Height - _Margin, _ImageSize.Width, _ImageSize.Height)
                     textRect = New Rectangle(_Margin, _Margin, Me.Width - (_Margin * 2), Me.Height - imageRect.Y - _Margin)
-                    Exit Select
                 Case TextImageRelation.TextBeforeImage
                     imageRect = New Rectangle(CInt((Me.Width + imageTextWidth) / 2 - _ImageSize.Width), CInt((Me.Height - _ImageSize.Height) / 2), _ImageSize.Width, _ImageSize.Height)
                     textRect = New Rectangle(CInt((Me.Width - imageTextWidth) / 2), _Margin, textWidth, Me.Height - _Margin * 2)
-                    Exit Select
             End Select
 
             ' Right-to-left mirrors each rectangle's X about the control width and keeps its size.
