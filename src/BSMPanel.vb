@@ -218,9 +218,9 @@ Imports DalnoNix.BS.CG.WindowUI
                                 If TypeOf c Is BSMPanel Then
                                     If Not c.Equals(Me) Then
 
-                                        Dim temt As BSMPanel = c
+                                        Dim sibling As BSMPanel = c
 
-                                        temt.IsFocus = False
+                                        sibling.IsFocus = False
                                     End If
                                 End If
                             Catch
@@ -342,12 +342,12 @@ Imports DalnoNix.BS.CG.WindowUI
             g.DrawImage(_BSIcoImage, New Rectangle(BSIcoPoint.X, BSIcoPoint.Y, size.Width, size.Height))
         End If
     End Sub
-    Private Sub BSTimeForm_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub BSMPanel_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Me.Drawing(e.Graphics)
     End Sub
 
 
-    Private Sub BSTimeForm_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub BSMPanel_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If Highlightframe = True Then
             Me.Invalidate()
         End If
@@ -394,11 +394,11 @@ Imports DalnoNix.BS.CG.WindowUI
     End Sub
 
 
-    Private Sub BSTimeForm_MouseClick(sender As Object, e As MouseEventArgs) Handles Me.MouseClick
+    Private Sub BSMPanel_MouseClick(sender As Object, e As MouseEventArgs) Handles Me.MouseClick
         Me.IsFocus = True
     End Sub
 
-    Private Sub BSTimeForm_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub BSMPanel_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
 
             If Me.Downeffect = True Then
@@ -410,7 +410,7 @@ Imports DalnoNix.BS.CG.WindowUI
         End If
     End Sub
 
-    Private Sub BSTimeForm_MouseUp(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
+    Private Sub BSMPanel_MouseUp(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Left Then
 
             If Me.Downeffect = True Then
@@ -487,14 +487,14 @@ Imports DalnoNix.BS.CG.WindowUI
     End Function
 
 
-    Private Sub BSTimeForm_MouseEnter(sender As Object, e As EventArgs) Handles Me.MouseEnter
+    Private Sub BSMPanel_MouseEnter(sender As Object, e As EventArgs) Handles Me.MouseEnter
         If Me.InAndOutEffect Then
             _fangxiang = 2
             Timer2.Start()
         End If
     End Sub
 
-    Private Sub BSTimeForm_MouseLeave(sender As Object, e As EventArgs) Handles Me.MouseLeave
+    Private Sub BSMPanel_MouseLeave(sender As Object, e As EventArgs) Handles Me.MouseLeave
         If Me.InAndOutEffect Then
             _fangxiang = -2
             Timer2.Start()

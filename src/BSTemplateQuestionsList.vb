@@ -78,17 +78,17 @@ Public Class BSTemplateQuestionsList
         Dim bianhao As Integer = 0
         Dim zhangshu As Integer = 0
         Try
-            Dim iii As Integer = 0
+            Dim sequence As Integer = 0
             ' This runs after every add and reorder, so the numbers always follow the current
             ' child order in the panel.
             For Each mctrol As Control In FlowLayoutPanel1.Controls
                 Try
                     If TypeOf (mctrol) Is BS.CG.WindowUI.BSTemplateQuestions Then
                         Dim mlab As BS.CG.WindowUI.BSTemplateQuestions = mctrol
-                        iii = iii + 1
+                        sequence = sequence + 1
                         ' For example, the third item with TiShu 5 shows "3." + TiXingName +
                         ' "（5题）".
-                        mlab.Text = iii.ToString + "." + mlab.TiXingName + "（" + mlab.TiShu.ToString + "题）"
+                        mlab.Text = sequence.ToString + "." + mlab.TiXingName + "（" + mlab.TiShu.ToString + "题）"
                         bianhao = bianhao + 1
                         ' If one item throws, the exception is swallowed and the loop moves on to
                         ' the next item.
@@ -215,18 +215,18 @@ Public Class BSTemplateQuestionsList
                 Me.FlowLayoutPanel1.Controls.SetChildIndex(dragLabel, idx)
 
                 Me.FlowLayoutPanel1.Invalidate()
-                Dim iiii As Integer
-                Dim mmm As BS.CG.WindowUI.BSTemplateQuestions
-                Dim mnnn As Long()
+                Dim i As Integer
+                Dim item As BS.CG.WindowUI.BSTemplateQuestions
+                Dim ids As Long()
                 ' The ids are collected in the new order, and every child is cast to a section
                 ' item.
-                For iiii = 0 To Me.FlowLayoutPanel1.Controls.Count - 1
-                    mmm = Me.FlowLayoutPanel1.Controls.Item(iiii)
-                    ReDim Preserve mnnn(iiii)
-                    mnnn(iiii) = mmm.BSID
+                For i = 0 To Me.FlowLayoutPanel1.Controls.Count - 1
+                    item = Me.FlowLayoutPanel1.Controls.Item(i)
+                    ReDim Preserve ids(i)
+                    ids(i) = item.BSID
                 Next
                 ' The host gets the new order before the item texts are renumbered.
-                RaiseEvent BSPaiXuChanged(mnnn)
+                RaiseEvent BSPaiXuChanged(ids)
                 Call ShowBianHao()
 
             End If

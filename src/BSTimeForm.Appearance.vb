@@ -17,13 +17,13 @@ Partial Public Class BSTimeForm
         Dim mySize As Size = New Size(Me.Size.Width - 1 - Me.LineLand - 1, Me.Size.Height - 1 - Me.LineLand - 1)
         BS.CG.WindowUI.GDIHelper.InitializeGraphics(g)
         Dim myRect As Rectangle = New Rectangle(myPoint, mySize)
-        Dim myRoundRectangleriectangle = New BS.CG.WindowUI.RoundRectangle(myRect, New BS.CG.WindowUI.CornerRadius(Me.Radian))
-        BS.CG.WindowUI.GDIHelper.DrawPathOuterBorder(g, myRoundRectangleriectangle, Me.LineColor, Me.LineLand)
+        Dim myRoundRectangle = New BS.CG.WindowUI.RoundRectangle(myRect, New BS.CG.WindowUI.CornerRadius(Me.Radian))
+        BS.CG.WindowUI.GDIHelper.DrawPathOuterBorder(g, myRoundRectangle, Me.LineColor, Me.LineLand)
         If Me.TurnOnFocus And Me.IsFocus Then
             If Me.FocusIsFullColor Then
-                BS.CG.WindowUI.GDIHelper.DrawPathOuterBorder(g, myRoundRectangleriectangle, Me.FocusFullColor, Me.LineLand)
+                BS.CG.WindowUI.GDIHelper.DrawPathOuterBorder(g, myRoundRectangle, Me.FocusFullColor, Me.LineLand)
             Else
-                BS.CG.WindowUI.GDIHelper.DrawPathOuterBorder(g, myRoundRectangleriectangle, Me.LineFocuscolor, Me.LineLand)
+                BS.CG.WindowUI.GDIHelper.DrawPathOuterBorder(g, myRoundRectangle, Me.LineFocuscolor, Me.LineLand)
             End If
         End If
         If Highlightframe Then
@@ -62,10 +62,10 @@ Partial Public Class BSTimeForm
         stringFormat.Alignment = Me.BSStringFormatAlignment
         stringFormat.LineAlignment = Me.BSStringFormatLineAlignment
         ''绘制文字
-        Dim drush As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(BSTextColor)
+        Dim brush As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(BSTextColor)
         ' Blank or whitespace text is not drawn. BSText must not be Nothing here, because Trim is
         ' called on it.
-        If Me.BSText.Trim <> "" Then g.DrawString(BSText, BSTextFont, drush, CType(rect, RectangleF), stringFormat)
+        If Me.BSText.Trim <> "" Then g.DrawString(BSText, BSTextFont, brush, CType(rect, RectangleF), stringFormat)
         '绘制图标
         Dim IcoSize = Me.BSIcoSize
         If _BSIcoImage IsNot Nothing Then

@@ -228,8 +228,8 @@ Imports DalnoNix.BS.CG.WindowUI
                                 '查找所有同类型控件，除了当前控件外,全部变为非焦点状态
                                 If TypeOf controlItem Is BSTimeText Then
                                     If Not controlItem.Equals(Me) Then
-                                        Dim temp As BSTimeText = controlItem
-                                        temp.IsFocus = False
+                                        Dim sibling As BSTimeText = controlItem
+                                        sibling.IsFocus = False
                                     End If
                                 End If
                             Catch
@@ -337,12 +337,12 @@ Imports DalnoNix.BS.CG.WindowUI
         End If
 
     End Sub
-    Private Sub BSTimeForm_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub BSTimeText_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Drawing(e.Graphics)
     End Sub
 #End Region
 
-    Private Sub BSTimeForm_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub BSTimeText_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If Highlightframe Then
             Me.Invalidate()
         End If
@@ -387,13 +387,13 @@ Imports DalnoNix.BS.CG.WindowUI
 #End Region
 
 #Region "鼠标滑入点击事件"
-    Private Sub BSTimeForm_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
+    Private Sub BSTimeText_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
         IsFocus = True
     End Sub
 #End Region
 
 #Region "鼠标按下事件"
-    Private Sub BSTimeForm_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub BSTimeText_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
             If Downeffect Then
                 ' Press and hover share _fangxiang and _jishu, so whichever event came last
@@ -406,7 +406,7 @@ Imports DalnoNix.BS.CG.WindowUI
 #End Region
 
 #Region "鼠标松开事件"
-    Private Sub BSTimeForm_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub BSTimeText_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Left Then
             If Downeffect Then
                 _fangxiang = -2
@@ -470,7 +470,7 @@ Imports DalnoNix.BS.CG.WindowUI
 #End Region
 
 #Region "鼠标进入"
-    Private Sub BSTimeForm_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
+    Private Sub BSTimeText_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
         ' Entering dims toward the base minus 20 and leaving fades back, using the same timer as
         ' the press effect.
         If InAndOutEffect Then
@@ -481,7 +481,7 @@ Imports DalnoNix.BS.CG.WindowUI
 #End Region
 
 #Region "鼠标离开"
-    Private Sub BSTimeForm_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
+    Private Sub BSTimeText_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
         If InAndOutEffect Then
             _fangxiang = -2
             Timer2.Start()
@@ -695,14 +695,14 @@ Imports DalnoNix.BS.CG.WindowUI
 
 #Region "鼠标点击时获取时间"
 
-    Private Sub BsTextBox1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BsLabel2.MouseClick, BsLabel1.MouseClick, BsImgAutoButton2.MouseClick, BsImgAutoButton1.MouseClick
+    Private Sub BsLabel1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BsLabel2.MouseClick, BsLabel1.MouseClick, BsImgAutoButton2.MouseClick, BsImgAutoButton1.MouseClick
         ' Each click builds a new picker seeded with the current dates and shows it 1 px below the
         ' control's bottom-left corner. The chosen dates come back through BSGetDatetime.
-        Dim BSTimeForm As New BSTimeForm(QiShiTime, JieShuTime)
-        Dim p As New SuperContextMenu.PoperContainer(BSTimeForm)
+        Dim picker As New BSTimeForm(QiShiTime, JieShuTime)
+        Dim p As New SuperContextMenu.PoperContainer(picker)
         Dim pp As Point = PointToScreen(New Point(0, 0))
         p.Show(New Point(pp.X, pp.Y + Me.Height + 1))
-        AddHandler BSTimeForm.BSGetDatetime, AddressOf GetDatetime
+        AddHandler picker.BSGetDatetime, AddressOf GetDatetime
     End Sub
 
 #End Region

@@ -1,7 +1,7 @@
 Public Class CCBoxItem
     Private val As Integer
     Private m_name As String
-    Public Property [Value]() As Integer
+    Public Property Value() As Integer
         Get
             Return val
         End Get

@@ -79,11 +79,11 @@ Namespace BS.CG.WindowUI
 
                                     Else
                                         If Not BSDuoXuan Then
-                                            Dim mctrll As BSTemplateQuestions = mx
+                                            Dim sibling As BSTemplateQuestions = mx
                                             ' Setting False on a sibling takes the short path of
                                             ' its setter, so the clearing does not cascade
                                             ' further.
-                                            mctrll.BSIsJiaoDian = False
+                                            sibling.BSIsJiaoDian = False
                                         End If
                                     End If
                                 End If
@@ -109,12 +109,12 @@ Namespace BS.CG.WindowUI
         Private bsmenu As ContextMenuStrip = New ContextMenuStrip()
         Private Sub loadmenu()
 
-            Dim mtoolstripmeu As ToolStripMenuItem = New ToolStripMenuItem()
-            mtoolstripmeu.Name = "清空答案"
-            mtoolstripmeu.Text = "清空答案"
-            AddHandler mtoolstripmeu.Click, AddressOf bsdeletemenu
+            Dim menuItem As ToolStripMenuItem = New ToolStripMenuItem()
+            menuItem.Name = "清空答案"
+            menuItem.Text = "清空答案"
+            AddHandler menuItem.Click, AddressOf bsdeletemenu
 
-            bsmenu.Items.Add(mtoolstripmeu)
+            bsmenu.Items.Add(menuItem)
 
             ' The menu only offers clearing answers; the clearing itself is left to
             ' BSClickDelectMenu handlers.
@@ -206,7 +206,7 @@ Namespace BS.CG.WindowUI
                         New Single(4) {0.2F, 0.6F, 0.8F, 0.4F, 0.2F},
                         New Single(4) {0.0F, 0.3F, 0.6F, 0.8F, 1.0F})
 
-        Private UselessColor As Object = Color.FromArgb(159, 159, 159)
+        Private DisabledColor As Color = Color.FromArgb(159, 159, 159)
 
         Private DefaultTxtColor As Color = Color.FromArgb(255, 255, 255)
         Private HeightLightTxtColor As Color = Color.FromArgb(255, 255, 255)
@@ -606,21 +606,21 @@ Namespace BS.CG.WindowUI
             End If
 
             'draw text 
-            Dim foreColor As Color = If(Me.Enabled, Me.ForeColor, UselessColor)
+            Dim foreColor As Color = If(Me.Enabled, Me.ForeColor, DisabledColor)
 
             ' Selection and mouse state pick the text colour; a disabled control always uses the
-            ' grey UselessColor.
+            ' grey DisabledColor.
             If _BSIsJiaoDian = True Then
-                foreColor = If(Me.Enabled, FocusedTxtColor, UselessColor)
+                foreColor = If(Me.Enabled, FocusedTxtColor, DisabledColor)
             Else
                 Select Case _ControlState
 
                     Case EnumControlState.Default
-                        foreColor = If(Me.Enabled, DefaultTxtColor, UselessColor)
+                        foreColor = If(Me.Enabled, DefaultTxtColor, DisabledColor)
                     Case EnumControlState.HeightLight
-                        foreColor = If(Me.Enabled, HeightLightTxtColor, UselessColor)
+                        foreColor = If(Me.Enabled, HeightLightTxtColor, DisabledColor)
                     Case EnumControlState.Focused
-                        foreColor = If(Me.Enabled, FocusedTxtColor, UselessColor)
+                        foreColor = If(Me.Enabled, FocusedTxtColor, DisabledColor)
                 End Select
             End If
 

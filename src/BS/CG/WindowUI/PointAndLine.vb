@@ -15,26 +15,26 @@ Friend Class PointAndLine
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function GetPointIsInLine(ByVal pf As PointF, ByVal p1 As PointF, ByVal p2 As PointF, ByVal range As Double) As Boolean
-        Dim chaji1 As Double
+        Dim dot As Double
         ' Dot product of p1→p2 with p1→pf. Zero or less means the point projects at or before p1,
         ' so it is rejected rather than measured to the endpoint. A zero-length segment also
         ' returns here, before the division below.
-        chaji1 = (p2.X - p1.X) * (pf.X - p1.X) + (p2.Y - p1.Y) * (pf.Y - p1.Y)
+        dot = (p2.X - p1.X) * (pf.X - p1.X) + (p2.Y - p1.Y) * (pf.Y - p1.Y)
 
-        If chaji1 <= 0.0F Then
+        If dot <= 0.0F Then
             Return False
         End If
 
-        Dim chaji2 As Double
-        chaji2 = (p2.X - p1.X) * (p2.X - p1.X) + (p2.Y - p1.Y) * (p2.Y - p1.Y)
-        ' chaji2 is the squared length. A projection at or past p2 is rejected, so r stays
+        Dim lengthSquared As Double
+        lengthSquared = (p2.X - p1.X) * (p2.X - p1.X) + (p2.Y - p1.Y) * (p2.Y - p1.Y)
+        ' lengthSquared is the squared length. A projection at or past p2 is rejected, so r stays
         ' strictly between 0 and 1.
-        If chaji1 >= chaji2 Then
+        If dot >= lengthSquared Then
             Return False
         End If
-        ' Example: p1=(0,0), p2=(10,0), pf=(4,3) gives chaji1=40, chaji2=100, r=0.4, foot (4,0)
+        ' Example: p1=(0,0), p2=(10,0), pf=(4,3) gives dot=40, lengthSquared=100, r=0.4, foot (4,0)
         ' and d=3.
-        Dim r As Double = chaji1 / chaji2
+        Dim r As Double = dot / lengthSquared
 
         Dim mX As Double = p1.X + (p2.X - p1.X) * r
         Dim mY As Double = p1.Y + (p2.Y - p1.Y) * r
@@ -204,7 +204,7 @@ Friend Class PointAndLine
     ''' <summary>
     ''' Example: (0,0) and (3,4) give 5.
     ''' </summary>
-    Public Shared Function TowSpacing(ByVal p As Point, ByVal p2 As Point) As Single
+    Public Shared Function Distance(ByVal p As Point, ByVal p2 As Point) As Single
         Return CSng(Math.Sqrt((Math.Abs(p.X - p2.X) * Math.Abs(p.X - p2.X)) + (Math.Abs(p.Y - p2.Y) * Math.Abs(p.Y - p2.Y))))
     End Function
 End Class

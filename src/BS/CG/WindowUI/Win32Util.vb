@@ -32,8 +32,7 @@ Namespace BS.CG.WindowUI
         Public ReadOnly Property Rect() As Rectangle
             Get
                 ' Edges become a size: left 10, right 30 gives width 20.
-                Dim r As New Rectangle(Me.left, Me.top, Me.right - Me.left, Me.bottom - Me.top)
-                Return r
+                Return New Rectangle(Me.left, Me.top, Me.right - Me.left, Me.bottom - Me.top)
             End Get
         End Property
 
@@ -41,13 +40,11 @@ Namespace BS.CG.WindowUI
         ''' Converts a size to edges: x 5, width 10 gives right 15.
         ''' </summary>
         Public Shared Function FromXYWH(x As Integer, y As Integer, width As Integer, height As Integer) As RECT
-            Dim r As New RECT(x, y, x + width, y + height)
-            Return r
+            Return New RECT(x, y, x + width, y + height)
         End Function
 
         Public Shared Function FromRectangle(rect As Rectangle) As RECT
-            Dim r As New RECT(rect.Left, rect.Top, rect.Right, rect.Bottom)
-            Return r
+            Return New RECT(rect.Left, rect.Top, rect.Right, rect.Bottom)
         End Function
     End Structure
 

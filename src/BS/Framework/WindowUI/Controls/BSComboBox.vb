@@ -432,7 +432,7 @@ Namespace BS.Framework.WindowUI.Controls
 
         End Sub
 
-        Private Sub TXTextBox_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Private Sub BSComboBox_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         End Sub
 
