@@ -28,15 +28,15 @@ Public Class BS2020DataGridView
     Private Sub SetTableStyle()
         Select Case BSTableStyle
             Case TableStyle.Ddefault
-                Dim aaa As New DataGridViewCellStyle()
+                Dim alternatingStyle As New DataGridViewCellStyle()
                 Dim Headstyle As New DataGridViewCellStyle
                 Dim celStyle As New DataGridViewCellStyle
                 Dim celStyle2 As New DataGridViewCellStyle
                 DataGridView1.AllowUserToAddRows = False
                 DataGridView1.AllowUserToDeleteRows = False
-                aaa.BackColor = Color.FromArgb(248, 248, 248)
-                aaa.SelectionBackColor = Color.FromArgb(105, 210, 205)
-                DataGridView1.AlternatingRowsDefaultCellStyle = aaa
+                alternatingStyle.BackColor = Color.FromArgb(248, 248, 248)
+                alternatingStyle.SelectionBackColor = Color.FromArgb(105, 210, 205)
+                DataGridView1.AlternatingRowsDefaultCellStyle = alternatingStyle
                 DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
                 DataGridView1.BackgroundColor = Color.White
                 DataGridView1.BorderStyle = BorderStyle.None
@@ -319,7 +319,7 @@ Public Class BS2020DataGridView
 
     '全选.
     Private Sub BsButton7_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BsButton7.Click
-        Dim rowcount As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString()) '获取总行数
+        Dim rowcount As Integer = DataGridView1.Rows.Count '获取总行数
         For i As Integer = 0 To rowcount - 1 Step 1 '在总行数之间进行循环
             ' Needs the CheckU column, which exists only when BSShowCheck is on. These buttons are
             ' hidden otherwise.
@@ -333,7 +333,7 @@ Public Class BS2020DataGridView
 
     '反选.
     Private Sub BsButton8_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BsButton8.Click
-        Dim rowcount As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString()) '获取总行数
+        Dim rowcount As Integer = DataGridView1.Rows.Count '获取总行数
         For i As Integer = 0 To rowcount - 1 Step 1 '在总行数之间进行循环
             Dim chk As DataGridViewCheckBoxCell = DataGridView1.Rows(i).Cells("CheckU")   '取第i行第1列
             Dim tmp As Boolean = Convert.ToBoolean(chk.Value) '读取该行第1列的值
@@ -456,12 +456,12 @@ Public Class BS2020DataGridView
 
     '删选.
     Private Sub BsButton9_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BsButton9.Click
-        Dim dds As New DBoxGO("删除", "确定要删除吗?")
-        If dds.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        Dim confirm As New DBoxGO("删除", "确定要删除吗?")
+        If confirm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Me.Enabled = False
             ' Walks from the last row to the first. BSDeleteIDOK removes rows during the event,
             ' and going backwards keeps the indices still to be visited valid.
-            Dim rowcount As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString())
+            Dim rowcount As Integer = DataGridView1.Rows.Count
             '获取总行数
             For i As Integer = rowcount - 1 To 0 Step -1
                 '在总行数之间进行循环
@@ -484,8 +484,8 @@ Public Class BS2020DataGridView
             Me.PageNumber = CLng(Val(GetINI("System", "Page" + Me.ParentForm.Text)).ToString())
             Call ShowPageAndNumber()
             Me.Enabled = True
-            Dim ddsok As New DBoxOK("提示", "删除成功.")
-            ddsok.ShowDialog()
+            Dim done As New DBoxOK("提示", "删除成功.")
+            done.ShowDialog()
         End If
     End Sub
 

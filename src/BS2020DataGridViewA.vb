@@ -191,7 +191,7 @@ Public Class BS2020DataGridViewA
         ShowPageAndNumber()
     End Sub
 
-    Private Sub BS2020DataGridView_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BS2020DataGridViewA_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     End Sub
 
     Public Sub ShowPageAndNumber()
@@ -201,7 +201,7 @@ Public Class BS2020DataGridViewA
     End Sub
 
     Private Sub BsButton7_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BsButton7.Click
-        Dim rowNum As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString)
+        Dim rowNum As Integer = DataGridView1.Rows.Count
         For i As Integer = 0 To rowNum - 1
             ' Every row must have a checkbox cell in a column named "CheckBoxField", as added by
             ' fuxuankuan, or the cast fails. An unset value counts as unchecked.
@@ -214,7 +214,7 @@ Public Class BS2020DataGridViewA
     End Sub
 
     Private Sub BsButton8_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BsButton8.Click
-        Dim rowNum As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString)
+        Dim rowNum As Integer = DataGridView1.Rows.Count
         For i As Integer = 0 To rowNum - 1
             Dim CheckBoxCell As DataGridViewCheckBoxCell = DirectCast(DataGridView1.Rows(i).Cells("CheckBoxField"), DataGridViewCheckBoxCell)
             Dim value As Boolean = Convert.ToBoolean(CheckBoxCell.Value)
@@ -321,15 +321,15 @@ Public Class BS2020DataGridViewA
 
     Private Sub BsButton9_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BsButton9.Click
         ' Only OK continues. Any other result leaves every row untouched.
-        Dim sd As New DBoxGO("Warming", "Would you like to delete this data?" + vbCr + "Be sure to make a backup in advance.")
-        Dim dr As DialogResult = sd.ShowDialog()
+        Dim confirm As New DBoxGO("Warming", "Would you like to delete this data?" + vbCr + "Be sure to make a backup in advance.")
+        Dim dr As DialogResult = confirm.ShowDialog()
         If dr = Windows.Forms.DialogResult.OK Then
 
 
             ' Disabling the control keeps the user from clicking or dragging rows while DoEvents
             ' below pumps messages mid-loop.
             Me.Enabled = False
-            Dim rowNum As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString)
+            Dim rowNum As Integer = DataGridView1.Rows.Count
             ' Counting down from the last row keeps lower indexes valid while a handler calls
             ' BSDeleteIDOK and removes row i during the loop. Removing row 2 of 5 shifts rows 3
             ' and 4, which were already visited.
@@ -351,8 +351,8 @@ Public Class BS2020DataGridViewA
             ShowPageAndNumber()
             Me.Enabled = True
             ' Shown once after every checked row has been raised, whatever the handlers did.
-            Dim sd1 As New DBoxOK("Success", "Operation completed.")
-            sd1.ShowDialog()
+            Dim done As New DBoxOK("Success", "Operation completed.")
+            done.ShowDialog()
         End If
     End Sub
     ''' <summary>

@@ -30,7 +30,7 @@ Partial Class BS2020DataGridViewB
         Me.BsButton6 = New DalnoNix.BS.CG.WindowUI.BSButton()
         Me.BsButton5 = New DalnoNix.BS.CG.WindowUI.BSButton()
         Me.BsTextBox1 = New DalnoNix.BS.CG.WindowUI.BSTextBox()
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25 = New TextEdit(Me.components)
+        Me._TextBox1 = New TextEdit(Me.components)
         Me.BsButton4 = New DalnoNix.BS.CG.WindowUI.BSButton()
         Me.BsButton3 = New DalnoNix.BS.CG.WindowUI.BSButton()
         Me.BsButton2 = New DalnoNix.BS.CG.WindowUI.BSButton()
@@ -182,7 +182,7 @@ Partial Class BS2020DataGridViewB
         Me.BsTextBox1.BSRegexOnfoo = False
         Me.BsTextBox1.BSRegexTxt = Nothing
         Me.BsTextBox1.BSRegexTxtTooltip = Nothing
-        Me.BsTextBox1.Controls.Add(Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25)
+        Me.BsTextBox1.Controls.Add(Me._TextBox1)
         Me.BsTextBox1.Font = New System.Drawing.Font("微软雅黑", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.BsTextBox1.ForeColor = System.Drawing.SystemColors.WindowText
         Me.BsTextBox1.Image = Nothing
@@ -200,21 +200,21 @@ Partial Class BS2020DataGridViewB
         Me.BsTextBox1.Text = "0"
         Me.BsTextBox1.Tooltip = ""
         '
-        'object_47466a20_7cd1_4bb4_97a3_9fa857745d25
+        '_TextBox1
         '
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25.BackColor = System.Drawing.Color.White
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25.Font = New System.Drawing.Font("微软雅黑", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25.InputType = DalnoNix.TextEdit.EditType.BSSingle
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25.Location = New System.Drawing.Point(8, 6)
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25.Margin = New System.Windows.Forms.Padding(30, 3, 3, 3)
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25.MaxLength = 20
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25.Name = "_TextBox"
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25.Size = New System.Drawing.Size(32, 16)
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25.TabIndex = 0
-        Me.object_47466a20_7cd1_4bb4_97a3_9fa857745d25.Text = "0"
+        Me._TextBox1.BackColor = System.Drawing.Color.White
+        Me._TextBox1.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me._TextBox1.Font = New System.Drawing.Font("微软雅黑", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me._TextBox1.ForeColor = System.Drawing.SystemColors.WindowText
+        Me._TextBox1.InputType = DalnoNix.TextEdit.EditType.BSSingle
+        Me._TextBox1.Location = New System.Drawing.Point(8, 6)
+        Me._TextBox1.Margin = New System.Windows.Forms.Padding(30, 3, 3, 3)
+        Me._TextBox1.MaxLength = 20
+        Me._TextBox1.Name = "_TextBox"
+        Me._TextBox1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._TextBox1.Size = New System.Drawing.Size(32, 16)
+        Me._TextBox1.TabIndex = 0
+        Me._TextBox1.Text = "0"
         '
         'BsButton4
         '
@@ -375,7 +375,7 @@ Partial Class BS2020DataGridViewB
     Friend WithEvents BsButton6 As DalnoNix.BS.CG.WindowUI.BSButton
     Friend WithEvents BsButton5 As DalnoNix.BS.CG.WindowUI.BSButton
     Friend WithEvents BsTextBox1 As DalnoNix.BS.CG.WindowUI.BSTextBox
-    Friend WithEvents object_47466a20_7cd1_4bb4_97a3_9fa857745d25 As TextEdit
+    Friend WithEvents _TextBox1 As TextEdit
     Friend WithEvents BsButton4 As DalnoNix.BS.CG.WindowUI.BSButton
     Friend WithEvents BsButton3 As DalnoNix.BS.CG.WindowUI.BSButton
     Friend WithEvents BsButton2 As DalnoNix.BS.CG.WindowUI.BSButton

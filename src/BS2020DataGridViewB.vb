@@ -237,9 +237,9 @@ Public Class BS2020DataGridViewB
                 ' page number is now past the last page, the setter clamps it to SumPage; for
                 ' example, page 5 of 10-row pages becomes page 3 when 25 rows are shown 20 per
                 ' page.
-                Dim ccpp As Long = _CurrentPage
+                Dim page As Long = _CurrentPage
                 _CurrentPage = 0
-                CurrentPage = ccpp
+                CurrentPage = page
             End If
         End Set
         Get
@@ -338,7 +338,7 @@ Public Class BS2020DataGridViewB
     ''' <summary>
     ''' 读取上次停留页数
     ''' </summary>
-    Private Sub BS2020DataGridView_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub BS2020DataGridViewB_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The box shows the raw stored value, while PageNumber below is raised to at least 10.
         BsTextBox2.Text = Val(BSini.GetINI(BSTABLE, "PAGENUMBER")).ToString
         PageNumber = Val(BSini.GetINI(BSTABLE, "PAGENUMBER"))
@@ -349,7 +349,7 @@ Public Class BS2020DataGridViewB
     Private Sub BsButton7_Click(sender As Object, e As EventArgs) Handles BsButton7.Click
         '总行数
 
-        Dim num As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString())
+        Dim num As Integer = DataGridView1.Rows.Count
         Dim i As Integer
         For i = 0 To num - 1
             ' Only rows of the current page exist in the grid, so select-all and invert affect
@@ -368,7 +368,7 @@ Public Class BS2020DataGridViewB
     Private Sub BsButton8_Click(sender As Object, e As EventArgs) Handles BsButton8.Click
         '总行数
 
-        Dim num As Integer = Convert.ToInt32(DataGridView1.Rows.Count.ToString())
+        Dim num As Integer = DataGridView1.Rows.Count
         Dim i As Integer
         For i = 0 To num - 1
             Dim checkCell As DataGridViewCheckBoxCell = DataGridView1.Rows(i).Cells("XUANZHOng")
@@ -471,28 +471,28 @@ Public Class BS2020DataGridViewB
     ''' 获取选择题目的相应信息
     ''' </summary>
     Public Sub BSGetData(ByRef mmid() As Long, ByRef mtimu() As String, ByRef mdaan() As String, ByRef mtixing() As String, ByRef mnandu() As String, ByRef mzhangjie() As String)
-        Dim zzhong As Integer = 0
+        Dim count As Integer = 0
         Dim iIdx As Integer
         For iIdx = 0 To DataGridView1.RowCount - 1
             Dim checkCell As DataGridViewCheckBoxCell = DataGridView1.Rows(iIdx).Cells("XUANZHOng")
             '获取单元格的值
             Dim value As Boolean = Convert.ToBoolean(checkCell.Value)
             If value = True Then
-                ReDim Preserve mmid(zzhong)
-                ReDim Preserve mtimu(zzhong)
-                ReDim Preserve mdaan(zzhong)
-                ReDim Preserve mtixing(zzhong)
-                ReDim Preserve mnandu(zzhong)
-                ReDim Preserve mzhangjie(zzhong)
+                ReDim Preserve mmid(count)
+                ReDim Preserve mtimu(count)
+                ReDim Preserve mdaan(count)
+                ReDim Preserve mtixing(count)
+                ReDim Preserve mnandu(count)
+                ReDim Preserve mzhangjie(count)
                 ' Val turns a non-numeric ID into 0. DBNull cells become an empty string through
                 ' ToString.
-                mmid(zzhong) = Val(DataGridView1.Rows(iIdx).Cells("数据ID").Value.ToString)
-                mtimu(zzhong) = DataGridView1.Rows(iIdx).Cells("数据题目").Value.ToString
-                mdaan(zzhong) = DataGridView1.Rows(iIdx).Cells("数据答案").Value.ToString
-                mtixing(zzhong) = DataGridView1.Rows(iIdx).Cells("数据题型").Value.ToString
-                mnandu(zzhong) = DataGridView1.Rows(iIdx).Cells("数据难度").Value.ToString
-                mzhangjie(zzhong) = DataGridView1.Rows(iIdx).Cells("数据章节").Value.ToString
-                zzhong = zzhong + 1
+                mmid(count) = Val(DataGridView1.Rows(iIdx).Cells("数据ID").Value.ToString)
+                mtimu(count) = DataGridView1.Rows(iIdx).Cells("数据题目").Value.ToString
+                mdaan(count) = DataGridView1.Rows(iIdx).Cells("数据答案").Value.ToString
+                mtixing(count) = DataGridView1.Rows(iIdx).Cells("数据题型").Value.ToString
+                mnandu(count) = DataGridView1.Rows(iIdx).Cells("数据难度").Value.ToString
+                mzhangjie(count) = DataGridView1.Rows(iIdx).Cells("数据章节").Value.ToString
+                count = count + 1
             End If
 
 
@@ -566,7 +566,7 @@ Public Class BS2020DataGridViewB
     ''' The designer gives the control Padding 1, leaving the outer one-pixel ring uncovered by
     ''' child controls so these edge lines stay visible.
     ''' </summary>
-    Private Sub BS2020DataGridViewA_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+    Private Sub BS2020DataGridViewB_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
         e.Graphics.InterpolationMode = InterpolationMode.HighQualityBicubic
         e.Graphics.CompositingQuality = CompositingQuality.HighQuality
