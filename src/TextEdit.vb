@@ -230,7 +230,7 @@ Imports System.ComponentModel
                 c(i) = Convert.ToChar(AscW(c(i)) - 65248)
             End If
         Next
-        Return New [String](c)
+        Return New String(c)
     End Function
 #End Region
 End Class
